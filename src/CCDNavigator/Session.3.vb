@@ -2,8 +2,6 @@ Namespace CCDNavigator
 Partial Public Class Session
     Inherits System.Windows.Forms.Form
 
-    Public Property SessDate As Date
-    Public Property SessStart As Double
     ''' <summary>
     ''' Fills the five target slots starting at TargetRow, highlights CurrentTarget, then redraws
     ''' the chart.
