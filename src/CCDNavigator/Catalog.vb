@@ -5,6 +5,8 @@ Imports System.Drawing
 Imports System.Windows.Forms
 Imports System.Data
 Imports System.Security.Cryptography
+Imports CCDNavigator.Criteria
+Imports CCDNavigator.Chooser
 
 
 

@@ -11,15 +11,28 @@ Partial Public Class EzGuide
     Dim RetCode As String
     Dim DSX As DSO
     Dim FOV_Name
-    Dim FOV_Angle
-    Dim FOV_EW_Offset
-    Dim FOV_NS_Offset
+    ' TheSky6 FOVI property slots and values, and the chart's display mode slot and pole-up value.
+    Dim FOV_Angle = 1
+    Dim FOV_EW_Offset = 3
+    Dim FOV_NS_Offset = 4
+    Dim FOV_Active = 0
+    Dim FOV_Reference = 2
+    Dim FOV_Off = 0
+    Dim FOV_On = 1
+    Dim FOV_Screen = 0
+    Dim Chart_Display_Mode = 10
+    Dim Chart_Pole_Up = 1
     Dim Sky6Chart
     Dim Sky6FOVI
     Dim Sky6Scope
     Dim Sky6DataWizard
     Dim Sky6Utils
     Dim StarList
+    Dim PoleUpMode
+    Dim FieldSize, LastAngle As Double
+    ' A query of 1000 stars is run again one magnitude brighter, so 999 stars at most are kept.
+    Dim GuideStar(999), RangeStar(999) As GStar_Class
+    Dim GuideStarCount, RangeStarCount As Integer
 
 #End Region
 
@@ -71,7 +84,7 @@ Partial Public Class EzGuide
         StarList = Nothing
     End Sub
 
-    Private Sub RefreshButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
 
         ' Nomatch 
         RetCode = 5
@@ -80,7 +93,7 @@ Partial Public Class EzGuide
     End Sub
 
 
-    Private Sub EzGuide_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EzGuide_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         With Main
             ' This centres the dialog over Main. For example, Main at X 100 with width 800 has its
@@ -91,7 +104,7 @@ Partial Public Class EzGuide
 
     End Sub
 
-    Private Sub DoneButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DoneButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DoneButton.Click
 
         ' Centre At requested
         RetCode = 6
@@ -99,7 +112,7 @@ Partial Public Class EzGuide
 
     End Sub
 
-    Private Sub NextButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub NextButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NextButton.Click
 
         Try
             Main.Cascade(Main.NextPane).Close()
@@ -110,7 +123,7 @@ Partial Public Class EzGuide
 
     End Sub
 
-    Private Sub RestartButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestartButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RestartButton.Click
 
         Try
             Main.Cascade(Main.NextPane).Close()
@@ -121,7 +134,7 @@ Partial Public Class EzGuide
 
     End Sub
 
-    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyCancelButton.Click
         Try
             Main.Cascade(Main.NextPane).Close()
         Catch Ex As Exception
@@ -131,7 +144,7 @@ Partial Public Class EzGuide
 
     End Sub
 
-    Private Sub PreviewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PreviewButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
 
         Dim D_S_O As New DSO
         D_S_O.Init()
@@ -176,7 +189,7 @@ Partial Public Class EzGuide
 
     End Class
 
-    Private Sub ContinueButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContinueButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContinueButton.Click
         Try
             Main.Cascade(Main.NextPane).Close()
         Catch Ex As Exception
@@ -186,7 +199,7 @@ Partial Public Class EzGuide
 
     End Sub
 
-    Private Sub RestartButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestartButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RestartButton2.Click
         Try
             Main.Cascade(Main.NextPane).Close()
         Catch Ex As Exception

@@ -111,7 +111,7 @@ Partial Public Class EzGuide
         Next i
         ' FOV_Name stays empty when no FOVI matches Camera.FOVI.
         If FOV_Name = "" Then
-            PopUp.Launch("No FOVI named " + FOV_Name, Main.Location.X + Main.Size.Width / 2 - PopUp.Size.Width / 2, Main.Location.Y + Main.Height / 2 - PopUp.Size.Height / 2)
+            PopUp.Launch("No FOVI named " + Camera.FOVI, Main.Location.X + Main.Size.Width / 2 - PopUp.Size.Width / 2, Main.Location.Y + Main.Height / 2 - PopUp.Size.Height / 2)
             'restore settings
             Sky6FOVI.Property(FOV_Name, 0, FOV_Reference) = k
             With Sky6Chart

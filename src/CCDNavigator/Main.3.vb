@@ -53,7 +53,7 @@ Partial Public Class Main
                         MsgBox(ex.ToString)
                     End Try
                 End If
-                If Ifile Mod CInt(NFiles / 25) = 0 Then
+                If Ifile Mod Math.Max(1, CInt(NFiles / 25)) = 0 Then
                     WaitScreen.PercentDone.Value = CInt(100 * Ifile / NFiles)
                     WaitScreen.Refresh()
                     Application.DoEvents()
@@ -98,7 +98,7 @@ Partial Public Class Main
                         MsgBox(ex.ToString)
                     End Try
                 End If
-                If IfileD Mod CInt(NFilesD / 250) = 0 Then
+                If IfileD Mod Math.Max(1, CInt(NFilesD / 250)) = 0 Then
                     WaitScreen.PercentDone.Value = CInt(100 * IfileD / NFilesD)
                     WaitScreen.Refresh()
                     Application.DoEvents()
@@ -267,7 +267,7 @@ Partial Public Class Main
 
         If SaveFileFolder = "" Then
             SaveFileFolder = Folder_Sessions
-            Export(Folder_Profiles & ProfileName)
+            Export(Folder_Profiles & ProfileName & ".xml")
         End If
 
         Splash.Close()

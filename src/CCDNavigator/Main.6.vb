@@ -28,6 +28,26 @@ Partial Public Class Main
                                vbNewLine & "Click for more details")
     End Sub
 
+    ''' <summary>
+    ''' Fills the 25 target slots starting at TargetRow, then the list and page status.
+    ''' </summary>
+    Public Sub LoadPictures()
+        Dim i As Integer, Lbl As Label, Pic As PictureBox
+        For i = 0 To NRows * NCols - 1
+            Lbl = Me.Controls.Find("Label" & (i + 1).ToString, True)(0)
+            Pic = Me.Controls.Find("PictureBox" & (i + 1).ToString, True)(0)
+            If TargetRow + i < Objects.N_Obj Then
+                Lbl.Text = Objects.DSOO(TargetRow + i).Id : Lbl.Visible = True
+                ' A photo that fails to load leaves the box empty instead of stopping the page.
+                Try : Pic.Image = System.Drawing.Image.FromFile(CryptName(Folder_Catalogs & Objects.DSOO(TargetRow + i).Photo))
+                Catch ex As Exception : Pic.Image = Nothing : End Try : Pic.Visible = True
+                SetToolTip(Pic, TargetRow + i)
+            Else : Lbl.Visible = False : Pic.Visible = False : End If
+        Next
+        ListStatus.Text = Objects.N_Obj.ToString & IIf(Objects.N_Obj = 1, " target meets", " targets meet") & " your criteria"
+        PageStatus.Text = "Page " & (TargetRow \ (NRows * NCols) + 1).ToString & " of " & Math.Max(1, Math.Ceiling(Objects.N_Obj / (NRows * NCols))).ToString
+    End Sub
+
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         ShowPix(0)                          ' Show Picture in cascade
     End Sub

@@ -186,13 +186,13 @@ Public Class Moon
             ' One VEVENT per dark night, from DarkStart on that date to DarkEnd on the next day.
             VcalFile = VcalFile + "BEGIN:VEVENT" & vbCrLf
             If My.Forms.Session.SessDate.IsDaylightSavingTime And SaveUseDST Then
-                VcalFile += "DTSTART;VALUE=DATE:" + VcalDateTime(My.Forms.Session.SessDate, My.Forms.Session.DarkStart + 1 / 24) + vbCrLf  'NOTE: Moon.vb works in DST unlike all other horizon sections
+                VcalFile += "DTSTART;VALUE=DATE:" + Format.VcalDateTime(My.Forms.Session.SessDate, My.Forms.Session.DarkStart + 1 / 24) + vbCrLf  'NOTE: Moon.vb works in DST unlike all other horizon sections
             Else
-                VcalFile += "DTSTART;VALUE=DATE:" + VcalDateTime(My.Forms.Session.SessDate, My.Forms.Session.DarkStart) + vbCrLf
+                VcalFile += "DTSTART;VALUE=DATE:" + Format.VcalDateTime(My.Forms.Session.SessDate, My.Forms.Session.DarkStart) + vbCrLf
             End If
             VcalFile = VcalFile & "SUMMARY:Dark @ " & My.Forms.Observatory.ObsName & vbCrLf
-            VcalFile += "CREATED:" + VcalDateTime(Today, 0.5) + vbCrLf
-            VcalFile += "DTEND;VALUE=DATE:" + VcalDateTime(DateAdd(DateInterval.Day, 1, My.Forms.Session.SessDate), My.Forms.Session.DarkEnd) + vbCrLf
+            VcalFile += "CREATED:" + Format.VcalDateTime(Today, 0.5) + vbCrLf
+            VcalFile += "DTEND;VALUE=DATE:" + Format.VcalDateTime(DateAdd(DateInterval.Day, 1, My.Forms.Session.SessDate), My.Forms.Session.DarkEnd) + vbCrLf
 
             VcalFile = VcalFile & "END:VEVENT" & vbCrLf
 

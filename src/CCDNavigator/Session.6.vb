@@ -197,7 +197,7 @@ Partial Public Class Session
             Dim Fs As Object = CreateObject("Scripting.FilesystemObject")
             If Not (Fs.FolderExists(Main.SaveFileFolder)) Then
                 Main.SaveFileFolder = Main.Folder_Sessions
-                Main.Export(Main.Folder_Profiles & Main.ProfileName)
+                Main.Export(Main.Folder_Profiles & Main.ProfileName & ".xml")
             End If
             ' The default file name starts with the acquisition software's name. CCDAP and any
             ' unlisted software both use "CCDN".
@@ -237,7 +237,7 @@ Partial Public Class Session
                     i = i - 1
                 Loop
                 Main.SaveFileFolder = Mid(Fname, 1, i)
-                Main.Export(Main.Folder_Profiles & Main.ProfileName)
+                Main.Export(Main.Folder_Profiles & Main.ProfileName & ".xml")
                 Plan.Export(Fname)
                 PopUp.Launch("Session plan has been exported", Me.Location.X + (Me.Size.Width / 2) - (PopUp.Size.Width / 2), Me.Location.Y + (Me.Size.Height / 2) - (PopUp.Size.Height / 2))
             End If
