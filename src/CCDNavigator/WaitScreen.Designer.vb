@@ -51,6 +51,8 @@ Partial Class WaitScreen
         Me.Controls.Add(Me.AbortButton)
         Me.Controls.Add(Me.PercentDone)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximumSize = New System.Drawing.Size(290, 111)
+        Me.MinimumSize = New System.Drawing.Size(290, 111)
         Me.Name = "WaitScreen"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
