@@ -30,7 +30,7 @@ Partial Class CameraCalib
         '
         Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.OK_Button.BackColor = System.Drawing.SystemColors.Control
-        Me.OK_Button.Location = New System.Drawing.Point(81, 150)
+        Me.OK_Button.Location = New System.Drawing.Point(81, 205)
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(73, 21)
         Me.OK_Button.TabIndex = 0
@@ -46,14 +46,14 @@ Partial Class CameraCalib
         Me.GUI_MSG.Multiline = True
         Me.GUI_MSG.Name = "GUI_MSG"
         Me.GUI_MSG.ReadOnly = True
-        Me.GUI_MSG.Size = New System.Drawing.Size(215, 125)
+        Me.GUI_MSG.Size = New System.Drawing.Size(215, 180)
         Me.GUI_MSG.TabIndex = 2
         '
         'Cancel_Button
         '
         Me.Cancel_Button.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.Cancel_Button.BackColor = System.Drawing.SystemColors.Control
-        Me.Cancel_Button.Location = New System.Drawing.Point(160, 150)
+        Me.Cancel_Button.Location = New System.Drawing.Point(160, 205)
         Me.Cancel_Button.Name = "Cancel_Button"
         Me.Cancel_Button.Size = New System.Drawing.Size(73, 21)
         Me.Cancel_Button.TabIndex = 5
@@ -66,7 +66,7 @@ Partial Class CameraCalib
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.BackColor = System.Drawing.Color.GhostWhite
-        Me.ClientSize = New System.Drawing.Size(239, 180)
+        Me.ClientSize = New System.Drawing.Size(239, 235)
         Me.Controls.Add(Me.Cancel_Button)
         Me.Controls.Add(Me.OK_Button)
         Me.Controls.Add(Me.GUI_MSG)
@@ -74,7 +74,7 @@ Partial Class CameraCalib
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Location = New System.Drawing.Point(245, 212)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(245, 212)
+        Me.MaximumSize = New System.Drawing.Size(245, 267)
         Me.MinimizeBox = False
         Me.Name = "CameraCalib"
         Me.ShowInTaskbar = False
