@@ -55,16 +55,25 @@ Partial Class Chooser
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.RealPosition1 = New RestoreState.RealPosition(Me.components)
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox()
+        Me.Galaxy = New System.Windows.Forms.CheckBox()
+        Me.OpenCluster = New System.Windows.Forms.CheckBox()
+        Me.GlobularCluster = New System.Windows.Forms.CheckBox()
+        Me.BrightNebula = New System.Windows.Forms.CheckBox()
+        Me.PlanetaryNebula = New System.Windows.Forms.CheckBox()
+        Me.SupernovaRemnant = New System.Windows.Forms.CheckBox()
+        Me.Quasar = New System.Windows.Forms.CheckBox()
         Me.GroupBox2.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
         Me.SuspendLayout()
         '
         'OK_Button
         '
         Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.OK_Button.BackColor = System.Drawing.SystemColors.Control
-        Me.OK_Button.Location = New System.Drawing.Point(211, 362)
+        Me.OK_Button.Location = New System.Drawing.Point(211, 456)
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(65, 21)
         Me.OK_Button.TabIndex = 0
@@ -360,22 +369,89 @@ Partial Class Chooser
         '
         Me.RealPosition1.Parent = Nothing
         '
+        'GroupBox3
+        '
+        Me.GroupBox3.BackColor = System.Drawing.Color.GhostWhite
+        Me.GroupBox3.Controls.Add(Me.Galaxy)
+        Me.GroupBox3.Controls.Add(Me.OpenCluster)
+        Me.GroupBox3.Controls.Add(Me.GlobularCluster)
+        Me.GroupBox3.Controls.Add(Me.BrightNebula)
+        Me.GroupBox3.Controls.Add(Me.PlanetaryNebula)
+        Me.GroupBox3.Controls.Add(Me.SupernovaRemnant)
+        Me.GroupBox3.Controls.Add(Me.Quasar)
+        Me.GroupBox3.Location = New System.Drawing.Point(5, 358)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(467, 92)
+        Me.GroupBox3.TabIndex = 43
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "Object Classes"
+        '
+        'Galaxy
+        '
+        Me.Galaxy.AutoSize = True
+        Me.Galaxy.Location = New System.Drawing.Point(11, 19)
+        Me.Galaxy.Name = "Galaxy"
+        Me.Galaxy.Text = "Galaxy"
+        '
+        'OpenCluster
+        '
+        Me.OpenCluster.AutoSize = True
+        Me.OpenCluster.Location = New System.Drawing.Point(160, 19)
+        Me.OpenCluster.Name = "OpenCluster"
+        Me.OpenCluster.Text = "Open Cluster"
+        '
+        'GlobularCluster
+        '
+        Me.GlobularCluster.AutoSize = True
+        Me.GlobularCluster.Location = New System.Drawing.Point(310, 19)
+        Me.GlobularCluster.Name = "GlobularCluster"
+        Me.GlobularCluster.Text = "Globular Cluster"
+        '
+        'BrightNebula
+        '
+        Me.BrightNebula.AutoSize = True
+        Me.BrightNebula.Location = New System.Drawing.Point(11, 42)
+        Me.BrightNebula.Name = "BrightNebula"
+        Me.BrightNebula.Text = "Bright Nebula"
+        '
+        'PlanetaryNebula
+        '
+        Me.PlanetaryNebula.AutoSize = True
+        Me.PlanetaryNebula.Location = New System.Drawing.Point(160, 42)
+        Me.PlanetaryNebula.Name = "PlanetaryNebula"
+        Me.PlanetaryNebula.Text = "Planetary Nebula"
+        '
+        'SupernovaRemnant
+        '
+        Me.SupernovaRemnant.AutoSize = True
+        Me.SupernovaRemnant.Location = New System.Drawing.Point(310, 42)
+        Me.SupernovaRemnant.Name = "SupernovaRemnant"
+        Me.SupernovaRemnant.Text = "Supernova Remnant"
+        '
+        'Quasar
+        '
+        Me.Quasar.AutoSize = True
+        Me.Quasar.Location = New System.Drawing.Point(11, 65)
+        Me.Quasar.Name = "Quasar"
+        Me.Quasar.Text = "Quasar"
+        '
         'Chooser
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.GhostWhite
-        Me.ClientSize = New System.Drawing.Size(484, 388)
+        Me.ClientSize = New System.Drawing.Size(484, 482)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.OK_Button)
         Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox3)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Location = New System.Drawing.Point(100, 100)
         Me.MaximizeBox = False
-        Me.MaximumSize = New System.Drawing.Size(490, 420)
+        Me.MaximumSize = New System.Drawing.Size(490, 514)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(490, 420)
+        Me.MinimumSize = New System.Drawing.Size(490, 514)
         Me.Name = "Dialog4"
         Me.RealPosition1.SetRestoreLocation(Me, True)
         Me.ShowInTaskbar = False
@@ -386,6 +462,8 @@ Partial Class Chooser
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
         Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
         Me.ResumeLayout(False)
 
     End Sub
@@ -417,6 +495,14 @@ Partial Class Chooser
     Friend WithEvents NGC As System.Windows.Forms.CheckBox
     Friend WithEvents M As System.Windows.Forms.CheckBox
     Friend WithEvents LDN As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Galaxy As System.Windows.Forms.CheckBox
+    Friend WithEvents OpenCluster As System.Windows.Forms.CheckBox
+    Friend WithEvents GlobularCluster As System.Windows.Forms.CheckBox
+    Friend WithEvents BrightNebula As System.Windows.Forms.CheckBox
+    Friend WithEvents PlanetaryNebula As System.Windows.Forms.CheckBox
+    Friend WithEvents SupernovaRemnant As System.Windows.Forms.CheckBox
+    Friend WithEvents Quasar As System.Windows.Forms.CheckBox
 
 End Class
 End Namespace

@@ -12,7 +12,7 @@ Public Class Chooser
     Public Shared CatalogChoice As String = NameAIC
     ' ALL or "#NGC#IC#...", the ticked sub-catalogs; used only with NameDSE.
     Public Shared CatalogState As String = ALL
-    ' ALL or "#Galaxy#...", the object TYPEs kept. Only the profile sets it.
+    ' ALL or "#Galaxy#...", the object TYPEs kept; each class box shows its TYPE as its Text.
     Public Shared ClassState As String = ALL
 
     Private Sub Chooser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -22,6 +22,9 @@ Public Class Chooser
         ' Each sub-catalog box is named after its CATNME.
         For Each C As Object In GroupBox2.Controls
             If TypeOf C Is CheckBox Then C.Checked = (CatalogState = ALL Or CatalogState.IndexOf("#" & C.Name & "#") >= 0)
+        Next
+        For Each C As Object In GroupBox3.Controls
+            C.Checked = (ClassState = ALL Or ClassState.IndexOf("#" & C.Text & "#") >= 0)
         Next
     End Sub
 
@@ -35,6 +38,12 @@ Public Class Chooser
             End If
         Next
         If Unticked = 0 Then CatalogState = ALL
+        Unticked = 0
+        ClassState = "#"
+        For Each C As Object In GroupBox3.Controls
+            If C.Checked Then ClassState &= C.Text & "#" Else Unticked += 1
+        Next
+        If Unticked = 0 Then ClassState = ALL
         ' ShowDialog returns this result to the caller.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
