@@ -529,7 +529,7 @@ Public Class PlanClass
                 ' zero in on UT hour = 1 using waituntil
                 Dim SD As Date
                 Dim ST As Double
-                SD = List(it).StartDate
+                SD = Session.SessDate
                 ' StartTime is handled as a fraction of a day in local time. Subtracting the zone
                 ' plus daylight offset (hours / 24) gives UT. Example: 0.9 (21:36) with zone -5
                 ' and DST 1 gives 0.9 + 4/24 = 1.067, which rolls to the next day at 0.067 (01:36

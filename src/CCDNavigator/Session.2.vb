@@ -314,8 +314,8 @@ Partial Public Class Session
             Main.NextPane = IIf(Main.NextPane = Main.LastPane, 0, Main.NextPane + 1)
         Next I
         For I As Integer = Targets.N_Obj - 1 To 0 Step -1
-            Main.Cascade(I).TopMost = True
-            Main.Cascade(I).TopMost = False
+            Main.Cascade(I Mod Main.NCascade).TopMost = True
+            Main.Cascade(I Mod Main.NCascade).TopMost = False
         Next
         TargetRow = 0
         CurrentTarget = 0

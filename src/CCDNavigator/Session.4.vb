@@ -48,7 +48,7 @@ Partial Public Class Session
                     End Try
                     Dim NewPane As New Viewer
                     Main.Cascade(Main.NextPane) = NewPane
-                    Main.Cascade(Main.NextPane).Launch(Targets.DSOO(x), True)
+                    Main.Cascade(Main.NextPane).Launch(Targets.DSOO(x))
                     ' NextPane wraps from LastPane back to 0, so new panes reuse slots in turn and
                     ' replace the oldest one.
                     Main.NextPane = IIf(Main.NextPane = Main.LastPane, 0, Main.NextPane + 1)
@@ -84,7 +84,7 @@ Partial Public Class Session
                     End Try
                     Dim NewPane As New Viewer
                     Main.Cascade(Main.NextPane) = NewPane
-                    Main.Cascade(Main.NextPane).Launch(Targets.DSOO(x), True)
+                    Main.Cascade(Main.NextPane).Launch(Targets.DSOO(x))
                     Main.NextPane = IIf(Main.NextPane = Main.LastPane, 0, Main.NextPane + 1)
                     TargetRow = Math.Floor(x / (NCols * NRows)) * NCols * NRows
                     CurrentTarget = x
@@ -118,7 +118,7 @@ Partial Public Class Session
                     End Try
                     Dim NewPane As New Viewer
                     Main.Cascade(Main.NextPane) = NewPane
-                    Main.Cascade(Main.NextPane).Launch(Targets.DSOO(x), True)
+                    Main.Cascade(Main.NextPane).Launch(Targets.DSOO(x))
                     Main.NextPane = IIf(Main.NextPane = Main.LastPane, 0, Main.NextPane + 1)
                     TargetRow = Math.Floor(x / (NCols * NRows)) * NCols * NRows
                     CurrentTarget = x
@@ -154,7 +154,7 @@ Partial Public Class Session
         End Try
         Dim NewPane As New Viewer
         Main.Cascade(Main.NextPane) = NewPane
-        Main.Cascade(Main.NextPane).Launch(Targets.DSOO(CurrentTarget), True)
+        Main.Cascade(Main.NextPane).Launch(Targets.DSOO(CurrentTarget))
         Main.NextPane = IIf(Main.NextPane = Main.LastPane, 0, Main.NextPane + 1)
         LoadPictures()
     End Sub

@@ -159,6 +159,7 @@ Partial Public Class Session
                         TPlan.List(i).GuideStar = Plan.List(i).GuideStar
                         TPlan.List(i).GuideMag = Plan.List(i).GuideMag
                         TPlan.List(i).StartTime = Plan.List(i).StartTime
+                        TPlan.List(i).StartDate = Plan.List(i).StartDate
                         TPlan.List(i).SeriesType = Plan.List(i).SeriesType
                         TPlan.List(i).Repeat = Plan.List(i).Repeat
                         If Plan.List(i).Series(j).Count > 0 Then
@@ -173,8 +174,8 @@ Partial Public Class Session
                         End If
                     Next
                     TPlan.List(i).NSeries = nexp
-                    ' From this point Plan holds the compacted staircase series.
-                    Plan = TPlan
+                    ' Plan now holds this target's compacted staircase series.
+                    Plan.List(i) = TPlan.List(i)
                 End If
             End If
         Next
