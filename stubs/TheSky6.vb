@@ -71,11 +71,12 @@ End Class
     End Property
 End Class
 
-' The telescope never moves by itself: a slew completes at once, and GetAzAlt leaves dAz and dAlt
-' as they were set.
+' The telescope never moves by itself: a slew completes at once (IsSlewComplete answers SlewComplete,
+' 1 unless set), and GetAzAlt leaves dAz and dAlt as they were set.
 <ProgId("TheSky6.RASCOMTele")> Public Class RASCOMTele
     Public Shared IsConnected As Integer
     Public Shared dAz, dAlt, dRa, dDec As Double
+    Public Shared SlewComplete As Integer = 1
 
     Public Sub Connect()
         IsConnected = 1
@@ -89,7 +90,7 @@ End Class
     End Sub
 
     Public Function IsSlewComplete() As Integer
-        Return 1
+        Return SlewComplete
     End Function
 
     Public Sub SlewToRaDec(ByVal Ra As Double, ByVal Dec As Double, ByVal Name As String)

@@ -171,8 +171,9 @@ Partial Public Class Camera
 
         Text = CamName
         GuiType.Text = CamType
-        GuiSeqType.Text = SeqType
+        ' Acquisition goes first, as UpdateGui forces Shuffle while it still reads CCDSoft.
         GuiAcquire.Text = Acquisition
+        GuiSeqType.Text = SeqType
         ' The guiding box must match GuidingMode before UpdateGui next runs, or UpdateGui clears
         ' the FOVI.
         GuiGuiding.Text = GuidingMode
