@@ -105,15 +105,16 @@ Public Module Utils
         Return Range(Math.Atan2(Sin(DA), Cos(DC1 * PI / 180) * Tan(DC2 * PI / 180) - Sin(DC1 * PI / 180) * Cos(DA)) * 180 / PI)
     End Function
 
-    ' RA in hours of the point DX arcmin from (RA, DC) at position angle PA degrees.
+    ' RA in hours of the point DX arcmin from (RA, DC) at position angle PA + 180 degrees, so that
+    ' (RA, DC) lies about PA from it.
     Public Function PosRA(ByVal RA As Double, ByVal DC As Double, ByVal DX As Double, ByVal PA As Double) As Double
-        Dim D As Double = DX / 60 * PI / 180, P As Double = PA * PI / 180, C As Double = DC * PI / 180
+        Dim D As Double = -DX / 60 * PI / 180, P As Double = PA * PI / 180, C As Double = DC * PI / 180
         Return Range(15 * RA + Math.Atan2(Sin(P) * Sin(D) * Cos(C), Cos(D) - Sin(C) * Sin(PosDC(RA, DC, DX, PA) * PI / 180)) * 180 / PI) / 15
     End Function
 
-    ' DC in degrees of the point DX arcmin from (RA, DC) at position angle PA degrees.
+    ' DC in degrees of the point DX arcmin from (RA, DC) at position angle PA + 180 degrees.
     Public Function PosDC(ByVal RA As Double, ByVal DC As Double, ByVal DX As Double, ByVal PA As Double) As Double
-        Dim D As Double = DX / 60 * PI / 180, C As Double = DC * PI / 180
+        Dim D As Double = -DX / 60 * PI / 180, C As Double = DC * PI / 180
         Return Asin(Sin(C) * Cos(D) + Cos(C) * Sin(D) * Cos(PA * PI / 180)) * 180 / PI
     End Function
 #End Region

@@ -119,7 +119,7 @@ Public Class Viewer
             Dim N = CreateObject("Scripting.FileSystemObject")
             ' An exception in this block clears only the credit, and ThumbSize may keep its
             ' earlier text.
-            TargetImage.Image = IIf(N.FileExists(CryptName(Main.Folder_Catalogs & DRO.Photo)), Image.FromFile(CryptName(Main.Folder_Catalogs & DRO.Photo)), Nothing)
+            TargetImage.Image = IIf(N.FileExists(CryptName(Main.Folder_Catalogs & DRO.Photo)), Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CryptName(Main.Folder_Catalogs & DRO.Photo)))), Nothing)
             PhotoCredit.Text = "Image courtesy of " & DRO.Credit
             ThumbSize.Text = ""
             'This is specific to NASA SkyView files
