@@ -43,7 +43,7 @@ Partial Public Class Main
             MsgBox("Updating " & NFiles.ToString & " files at " & Photos_AIC)
 
             For Ifile = 0 To NFiles
-                FileName = Filess(Ifile).Substring(Filess(Ifile).LastIndexOf("\") + 1)
+                FileName = Path.GetFileName(Filess(Ifile))
 
                 If FileName.IndexOf(".jpg") > 0 Then
                     FileName = FileName.Substring(0, FileName.IndexOf(".jpg"))
@@ -88,7 +88,7 @@ Partial Public Class Main
             MsgBox("Updating " & NFilesD.ToString & " files at " & Photos_DSE)
 
             For IfileD = 0 To NFilesD
-                FileNameD = FilessD(IfileD).Substring(FilessD(IfileD).LastIndexOf("\") + 1)
+                FileNameD = Path.GetFileName(FilessD(IfileD))
 
                 If FileNameD.IndexOf(".jpg") > 0 Then
                     FileNameD = FileNameD.Substring(0, FileNameD.IndexOf(".jpg"))

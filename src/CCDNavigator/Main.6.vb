@@ -39,7 +39,7 @@ Partial Public Class Main
             If TargetRow + i < Objects.N_Obj Then
                 Lbl.Text = Objects.DSOO(TargetRow + i).Id : Lbl.Visible = True
                 ' A photo that fails to load leaves the box empty instead of stopping the page.
-                Try : Pic.Image = System.Drawing.Image.FromFile(CryptName(Folder_Catalogs & Objects.DSOO(TargetRow + i).Photo))
+                Try : Pic.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CryptName(Folder_Catalogs & Objects.DSOO(TargetRow + i).Photo))))
                 Catch ex As Exception : Pic.Image = Nothing : End Try : Pic.Visible = True
                 SetToolTip(Pic, TargetRow + i)
             Else : Lbl.Visible = False : Pic.Visible = False : End If

@@ -164,7 +164,7 @@ Public Class Moon
             EndDark = DateAdd(DateInterval.Minute, 1440 * LunarTerm, FirstJanary2000)
             Counter += 1 'Advance to next Month
         End While
-        My.Forms.Session.SessDate = EndDark
+        My.Forms.Session.SessDate = EndDark.Date
 
         '-----------------------------------------
         '   SETUP SESSION "SessDate" IN LUNAR DARK PHASE

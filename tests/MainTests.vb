@@ -1,0 +1,167 @@
+' The main window's jobs (J1-J21) through its own handlers on the default instances. Find and Dark
+' Cycle Dates ask through an InputBox, Load/Save Profile As through file dialogs, and About and
+' Help > Content open modal windows, so those tests call what the handler calls after the prompt.
+Imports System.Reflection
+
+Public Class MainTests
+    ' Raises a control's event as a user's click or scroll would.
+    Friend Shared Sub Raise(ByVal C As Object, ByVal EventName As String, ByVal E As EventArgs)
+        C.GetType().GetMethod("On" & EventName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(C, {E})
+    End Sub
+
+    <Fact> Public Sub PagesAndTooltipsShowTheTargets()
+        Dim M = Setup.Main(), O = M.Objects, N = O.N_Obj
+        Try
+            For i = N To 29 : O.DSOO(i) = O.DSOO(i Mod N) : Next
+            O.N_Obj = 30
+            M.RowLast.PerformClick()
+            Assert.Equal("Page 2 of 2", M.PageStatus.Text)
+            Assert.Equal(O.DSOO(29).Id, M.Label1.Text) : Assert.False(M.Label2.Visible)
+            M.PagePosn.Value = 4 : Raise(M.PagePosn, "Scroll", New ScrollEventArgs(ScrollEventType.ThumbPosition, 4))
+            Assert.Equal("Page 1 of 2", M.PageStatus.Text)
+            Assert.Equal(O.DSOO(4).Id, M.Label1.Text) : Assert.Equal(O.DSOO(28).Id, M.Label25.Text)
+            M.RowFirst.PerformClick()
+            Dim T = O.DSOO(0)
+            Assert.Equal(T.Id & vbNewLine & "   Available for " & T.Duration.ToHrAndMin & vbNewLine & "   From " & T.From.ToHM & vbNewLine & "   Until " & T.Until.ToHM & vbNewLine & "   Transit " & T.Transit.ToHM & vbNewLine & "Click for more details", M.ToolTip1.GetToolTip(M.PictureBox1))
+            Assert.NotNull(M.PictureBox1.Image)
+        Finally
+            M.SetupWindow()
+        End Try
+    End Sub
+
+    ' Each button sorts by its own key and is the only one lit.
+    <Fact> Public Sub SortButtonsOrderByTheirKey()
+        Dim M = Setup.Main(), O = M.Objects
+        Try
+            For Each B In {M.SortByID, M.SortByAvailability, M.SortBySize, M.SortByTransit, M.SortByPrecedence}
+                B.PerformClick()
+                For i = 1 To O.N_Obj - 1
+                    Dim A = O.DSOO(i - 1), Z = O.DSOO(i)
+                    Select Case B.Text
+                        Case "ID" : Assert.True(A.CatName < Z.CatName OrElse (A.CatName = Z.CatName AndAlso A.CatNum <= Z.CatNum))
+                        Case "Availability" : Assert.True(A.Duration >= Z.Duration)
+                        Case "Size" : Assert.True(A.Size >= Z.Size)
+                        Case "Transit" : Assert.True(A.Transit <= Z.Transit)
+                        Case "Precedence" : Assert.True(A.From < Z.From OrElse (A.From = Z.From AndAlso A.Until <= Z.Until))
+                    End Select
+                Next
+                Assert.Equal(O.DSOO(0).Id, M.Label1.Text)
+                Assert.Equal(1, B.Parent.Controls.Cast(Of Control).Count(Function(X) X.BackColor = M.ButtonHiLite))
+                Assert.Equal(M.ButtonHiLite, B.BackColor)
+            Next
+        Finally
+            M.SetupWindow()
+        End Try
+    End Sub
+
+    ' A thumbnail opens its Viewer in the next slot; a second click raises that one.
+    <Fact> Public Sub ThumbnailOpensItsViewerOnce()
+        Dim M = Setup.Main()
+        Try
+            M.CloseAll()
+            Raise(M.PictureBox2, "Click", EventArgs.Empty)
+            Dim V = M.Cascade(0)
+            Assert.Equal(M.Objects.DSOO(1).Id, V.DRO.ID) : Assert.Equal(1, M.NextPane)
+            Raise(M.PictureBox2, "Click", EventArgs.Empty)
+            Assert.Same(V, M.Cascade(0)) : Assert.Equal(1, M.NextPane) : Assert.True(V.Visible)
+            Raise(M.PictureBox1, "Click", EventArgs.Empty)
+            Assert.Equal(M.Objects.DSOO(0).Id, M.Cascade(1).DRO.ID)
+        Finally
+            M.CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub CloseAllClosesViewersAndFavorites()
+        Dim M = Setup.Main()
+        M.CloseAll() : M.ShowPix(0)
+        Dim V = M.Cascade(0), F = My.Forms.Favorites
+        F.Show()
+        M.CloseAllToolStripMenuItem.PerformClick()
+        Assert.True(V.IsDisposed) : Assert.True(F.IsDisposed) : Assert.Equal(0, M.NextPane)
+    End Sub
+
+    ' Save Profile writes Profiles\<name>.xml; Load reads it with Import.
+    <Fact> Public Sub SavedProfileIsReadBack()
+        Dim M = Setup.Main(), F = Path.Combine(Setup.Navigator, "Profiles", "MainTests.xml"), Name = M.ProfileName, Size = Criteria.MinSize
+        Try
+            M.ProfileName = "MainTests" : Criteria.MinSize = 61
+            M.SaveProfileToolStripMenuItem.PerformClick()
+            M.ProfileName = Name : Criteria.MinSize = Size
+            Assert.True(M.Import(F))
+            Assert.Equal("MainTests", M.ProfileName) : Assert.Equal(61.0, Criteria.MinSize)
+        Finally
+            File.Delete(F) : M.ProfileName = Name : Criteria.MinSize = Size
+        End Try
+    End Sub
+
+    ' What Dark Cycle Dates runs for each lunation: the next moonless nights, one VEVENT each.
+    <Fact> Public Sub DarkCycleFindsTheNextMoonlessNights()
+        Setup.Main()
+        Dim S = My.Forms.Session, D = S.SessDate
+        Try
+            S.SessDate = #12/15/2026# : Moon.VcalFile = ""
+            Assert.Equal(FormatDateTime(#1/5/2027#, DateFormat.ShortDate) & " - " & FormatDateTime(#1/9/2027#, DateFormat.ShortDate), Moon.DarkCycle())
+            Assert.Equal(5, Split(Moon.VcalFile, "BEGIN:VEVENT").Length - 1)
+            Assert.Equal(#12/15/2026#, S.SessDate)
+        Finally
+            S.SessDate = D
+        End Try
+    End Sub
+
+    ' Dark (-3) only when the Moon is down from dark start to dark end.
+    <Fact> Public Sub DarkNightNeedsTheMoonDownAllNight()
+        Setup.Main()
+        Dim S = My.Forms.Session, D = S.SessDate
+        Try
+            S.SessDate = #1/7/2027# : Assert.Equal(-3.0, CDbl(Moon.Get_Lunar_Session()))
+            S.SessDate = #12/24/2026# : Assert.Equal(-2.0, CDbl(Moon.Get_Lunar_Session()))
+            S.SessDate = #1/10/2027# : Assert.InRange(CDbl(Moon.Get_Lunar_Session()), S.DarkStart, 1.0)
+            S.SessDate = #1/4/2027# : Assert.InRange(CDbl(Moon.Get_Lunar_Session()), 1.0, S.DarkEnd)
+        Finally
+            S.SessDate = D
+        End Try
+    End Sub
+
+    ' About's Splash (opened modeless here) shows the version and the registration; a click closes it.
+    <Fact> Public Sub SplashShowsVersionAndRegistration()
+        Dim M = Setup.Main(), Sp = My.Forms.Splash
+        Sp.Show()
+        Assert.Equal("Version " & M.ApVersion, Sp.GUI_VERSION.Text)
+        Assert.Equal("Unlicensed * For Evaluation Only *", Sp.Registration.Text)
+        Raise(Sp, "Click", EventArgs.Empty)
+        Assert.True(Sp.IsDisposed)
+    End Sub
+
+    ' Only favourites transiting in the dark are listed; with none the notice stays shut.
+    <Fact> Public Sub FavoritesNoticeListsWhatTransitsInTheDark()
+        Dim M = Setup.Main(), S = My.Forms.Session, D = S.SessDate
+        Try
+            S.SessDate = #12/15/2026# : M.CheckFavs()
+            Assert.Equal("2 Favorites available on " & S.SessDate, My.Forms.Favorites.Text)
+            Assert.Equal("M31" & vbNewLine & "M42" & vbNewLine, My.Forms.Favorites.Message.Text)
+            My.Forms.Favorites.Close()
+            S.SessDate = #6/15/2027# : M.CheckFavs()
+            Assert.False(My.Forms.Favorites.Visible)
+        Finally
+            S.SessDate = D : My.Forms.Favorites.Close()
+        End Try
+    End Sub
+
+    ' Exit stores the position and Auto updates in the profile; the next start uses both.
+    <Fact> Public Sub ExitSavesPositionAndAutoUpdatesForTheNextStart()
+        Setup.Main()
+        Dim D = My.Forms.Session.SessDate, F = Path.Combine(Setup.Navigator, "Profiles", "Default.xml")
+        Dim N As CCDNavigator.Main = Nothing, Saved = File.ReadAllBytes(F)
+        Try
+            N = StartTests.StartAgain()
+            N.Location = New Point(123, 77)
+            N.AutoUpdatesToolStripMenuItem.PerformClick()
+            GetType(CCDNavigator.Main).GetMethod("OnApplicationExit", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(N, {N, EventArgs.Empty})
+            N = StartTests.StartAgain()
+            Assert.Equal(New Point(123, 77), N.Location)
+            Assert.False(N.AutoUpdatesToolStripMenuItem.Checked)
+        Finally
+            File.WriteAllBytes(F, Saved) : StartTests.PutBack(N, D)
+        End Try
+    End Sub
+End Class
