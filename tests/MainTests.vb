@@ -1,6 +1,7 @@
 ' The main window's jobs (J1-J21) through its own handlers on the default instances. Find and Dark
 ' Cycle Dates ask through an InputBox, Load/Save Profile As through file dialogs, and About and
 ' Help > Content open modal windows, so those tests call what the handler calls after the prompt.
+Imports System.Linq
 Imports System.Reflection
 
 Public Class MainTests
@@ -68,6 +69,54 @@ Public Class MainTests
             Assert.Equal(M.Objects.DSOO(0).Id, M.Cascade(1).DRO.ID)
         Finally
             M.CloseAll()
+        End Try
+    End Sub
+
+    ' Answers each InputBox with the next entry from a timer, as a user would type it, and closes
+    ' any other modal window (ViewPlan).
+    Private Shared Function Answer(ByVal ParamArray Entries() As String) As Timer
+        Dim Q As New Queue(Of String)(Entries), T As New Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If Not (F.Modal AndAlso F.Visible) Then Continue For
+                                   Dim B = F.Controls.OfType(Of TextBox).FirstOrDefault()
+                                   If B Is Nothing OrElse Q.Count = 0 Then F.Close() : Continue For
+                                   B.Text = Q.Dequeue() : F.AcceptButton.PerformClick()
+                               Next
+                           End Sub
+        T.Start()
+        Return T
+    End Function
+
+    ' Find tries the exact ID, then an alias, then part of an alias; an unknown ID gets the PopUp.
+    <Fact> Public Sub FindTriesIdThenAliasThenPartOfAnAlias()
+        Dim M = Setup.Main(), T = Answer("m 51", "ngc 3031", "Orion Neb", "zz99")
+        Try
+            M.CloseAll()
+            For Each Id In {"M51", "M81", "M42"}
+                M.FindToolStripMenuItem.PerformClick()
+                Assert.Equal(Id, M.Cascade((M.NextPane + M.NCascade - 1) Mod M.NCascade).DRO.ID)
+                Assert.Equal(Id, M.Label1.Text)
+            Next
+            M.FindToolStripMenuItem.PerformClick()
+            Assert.Equal("zz99 not found", My.Forms.PopUp.Message.Text)
+        Finally
+            T.Stop() : M.CloseAll()
+        End Try
+    End Sub
+
+    ' Dark Cycle Dates refuses a non-number and writes the text and calendar for a number.
+    <Fact> Public Sub DarkCycleDatesWritesTextAndCalendar()
+        Dim M = Setup.Main(), F = M.Folder_Sessions & "Dark Cycle @ " & My.Forms.Observatory.ObsName
+        Dim T = Answer("abc", "2")
+        Try
+            M.AnnualDarkCycleToolStripMenuItem.PerformClick()
+            Assert.False(File.Exists(F & ".txt"))
+            M.AnnualDarkCycleToolStripMenuItem.PerformClick()
+            Assert.Contains(" - ", File.ReadAllText(F & ".txt"))
+            Assert.Contains("BEGIN:VEVENT", File.ReadAllText(F & ".vcal"))
+        Finally
+            T.Stop() : File.Delete(F & ".txt") : File.Delete(F & ".vcal")
         End Try
     End Sub
 

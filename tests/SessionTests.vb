@@ -58,6 +58,7 @@ Public Class SessionTests
         Assert.Equal(S.Targets.DSOO(11).Id, M.Cascade(1).DRO.Id)
         Assert.Equal("12 targets - Page 1 of 3", S.ListStatus.Text)
         Assert.Equal({S.Targets.DSOO(0).Id, S.Targets.DSOO(4).Id}, {S.Label1.Text, S.Label5.Text})
+        Assert.NotNull(S.PictureBox5.Image)
         Assert.Contains(S.Chart1.Series("Target0").Points, Function(P) P.Y = 5)
         Assert.Contains(S.Chart1.Series("Moon").Points, Function(P) P.Y = 0)
         Assert.Equal({S.SessDur.ToHrAndMin, S.DarkStart.ToLTUT, S.DarkEnd.ToLTUT}, {S.SessTime.Text, S.T1.Text, S.T5.Text})

@@ -33,7 +33,7 @@ Partial Public Class Session
             Label1.BackColor = IIf(TargetRow = CurrentTarget, Main.HiLiteColor, Main.NormalColor)
             ' A photo that fails to load leaves the box empty instead of stopping the page from
             ' loading.
-            Try : PictureBox1.Image = System.Drawing.Image.FromFile(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow).Photo))
+            Try : PictureBox1.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow).Photo))))
             Catch ex As Exception : PictureBox1.Image = Nothing : End Try : PictureBox1.Visible = True
             Try : Main.Cascade(Main.NextPane).Close() : Catch ex As Exception : End Try
         Else : Label1.Visible = False : PictureBox1.Visible = False : End If
@@ -41,7 +41,7 @@ Partial Public Class Session
         If TargetRow + 1 < Targets.N_Obj Then
             Label2.Text = Targets.DSOO(TargetRow + 1).Id : Label2.Visible = True
             Label2.BackColor = IIf(TargetRow + 1 = CurrentTarget, Main.HiLiteColor, Main.NormalColor)
-            Try : PictureBox2.Image = System.Drawing.Image.FromFile(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 1).Photo))
+            Try : PictureBox2.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 1).Photo))))
             Catch ex As Exception : PictureBox2.Image = Nothing : End Try : PictureBox2.Visible = True
             Try : Main.Cascade(Main.NextPane).Close() : Catch ex As Exception : End Try
         Else : Label2.Visible = False : PictureBox2.Visible = False : End If
@@ -49,7 +49,7 @@ Partial Public Class Session
         If TargetRow + 2 < Targets.N_Obj Then
             Label3.Text = Targets.DSOO(TargetRow + 2).Id : Label3.Visible = True
             Label3.BackColor = IIf(TargetRow + 2 = CurrentTarget, Main.HiLiteColor, Main.NormalColor)
-            Try : PictureBox3.Image = System.Drawing.Image.FromFile(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 2).Photo))
+            Try : PictureBox3.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 2).Photo))))
             Catch ex As Exception : PictureBox3.Image = Nothing : End Try : PictureBox3.Visible = True
             Try : Main.Cascade(Main.NextPane).Close() : Catch ex As Exception : End Try
         Else : Label3.Visible = False : PictureBox3.Visible = False : End If
@@ -57,7 +57,7 @@ Partial Public Class Session
         If TargetRow + 3 < Targets.N_Obj Then
             Label4.Text = Targets.DSOO(TargetRow + 3).Id : Label4.Visible = True
             Label4.BackColor = IIf(TargetRow + 3 = CurrentTarget, Main.HiLiteColor, Main.NormalColor)
-            Try : PictureBox4.Image = System.Drawing.Image.FromFile(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 3).Photo))
+            Try : PictureBox4.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 3).Photo))))
             Catch ex As Exception : PictureBox4.Image = Nothing : End Try : PictureBox4.Visible = True
             Try : Main.Cascade(Main.NextPane).Close() : Catch ex As Exception : End Try
         Else : Label4.Visible = False : PictureBox4.Visible = False : End If
@@ -65,7 +65,7 @@ Partial Public Class Session
         If TargetRow + 4 < Targets.N_Obj Then
             Label5.Text = Targets.DSOO(TargetRow + 4).Id : Label5.Visible = True
             Label5.BackColor = IIf(TargetRow + 4 = CurrentTarget, Main.HiLiteColor, Main.NormalColor)
-            Try : PictureBox5.Image = System.Drawing.Image.FromFile(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 4).Photo))
+            Try : PictureBox5.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(CryptName(Main.Folder_Catalogs & Targets.DSOO(TargetRow + 4).Photo))))
             Catch ex As Exception : PictureBox5.Image = Nothing : End Try : PictureBox5.Visible = True
             Try : Main.Cascade(Main.NextPane).Close() : Catch ex As Exception : End Try
         Else : Label5.Visible = False : PictureBox5.Visible = False : End If
