@@ -47,7 +47,7 @@ Public Class CameraSiteTests
     End Sub
 
     ' Types a name into a file dialog and presses Open or Save.
-    Private Shared Sub Pick(ByVal F As Form, ByVal Name As String)
+    Friend Shared Sub Pick(ByVal F As Form, ByVal Name As String)
         F.Controls.OfType(Of ComboBox).Where(Function(B) B.GetType() Is GetType(ComboBox)).OrderBy(Function(B) B.Top).First().Text = Name
         F.Controls.OfType(Of Button).First(Function(B) B.Text = "Open" Or B.Text = "Save").PerformClick()
     End Sub
@@ -96,7 +96,7 @@ Public Class CameraSiteTests
         C.GuiAcquire.Text = "MaximDL" : C.GuiGuiding.Text = "Off Axis Guided" : C.GuiNFltrs.Value = 7
         C.Gui2x2Ohd.Value = 7.5D : C.GuiRotator.Checked = True : C.GuiInitAngle.Value = 30 : C.Filter1.BackColor = Color.FromArgb(10, 20, 30) : C.FltrBin6.Value = 3
         C.GuiFOVI.Text = "FOVI 2" ' last: any UpdateGui while the method differs from the stored one clears it
-        Answer(Sub(F) Pick(F, "TestCam"))
+        Answer(Sub(F) Pick(F, M.Folder_Cameras.Replace("\", "/") & "TestCam")) ' the dialog's own "/" path
         C.SaveAsToolStripMenuItem.PerformClick()
         Assert.Equal("TestCam", C.Text)
         C.Init("Other") : C.CameraSetup()
@@ -213,7 +213,7 @@ Public Class CameraSiteTests
         O.Show()
         O.LatDegs.Value = 47 : O.Longitude_E.PerformClick() : O.LngDegs.Value = 8 : O.ObsZone.Value = 1 : O.ObsAltitude.Value = 1400
         O.AzPosn.Value = 200 : O.ElPosn.Value = 25
-        Answer(Sub(F) Pick(F, "TestSite"))
+        Answer(Sub(F) Pick(F, M.Folder_Sites.Replace("\", "/") & "TestSite"))
         O.SaveAsToolStripMenuItem.PerformClick()
         Assert.Equal("TestSite", O.Text)
         Assert.True(File.Exists(M.Folder_Sites & "TestSite.xml"))

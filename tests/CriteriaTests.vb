@@ -101,6 +101,21 @@ Public Class CriteriaTests
         Assert.Contains("#NGC2244#", Kept()) ' Dec 4.9 at 54.9
     End Sub
 
+    ' From and Until are where the target crosses the Lowest Elevation, as DSO.EL puts it; what never
+    ' reaches it in the dark is dropped.
+    <Fact> Public Sub AvailabilityEndsWhereTheTargetCrossesTheLowestElevation()
+        Criteria.MinElev = 30
+        Dim C As New Catalog
+        C.Import(Chooser.NameAIC & ".xml")
+        C.Filter(Chooser.NameAIC & ".xml")
+        For K As Integer = 0 To C.N_Obj - 1
+            If C.DSOO(K).Id = "M31" Then Assert.InRange(C.DSOO(K).EL(C.DSOO(K).Until), 29.5, 30.5)
+            If C.DSOO(K).Id = "M81" Then Assert.InRange(C.DSOO(K).EL(C.DSOO(K).From), 29.5, 30.5)
+        Next
+        Criteria.MinElev = 60
+        Assert.Equal("#M31#M33#M45#M81#NGC7331#", Kept())
+    End Sub
+
     <Fact> Public Sub FaintestMagnitudeDropsFainterObjects()
         Criteria.MinMag = 8
         Assert.DoesNotContain("#M51#", Kept()) ' 8.4

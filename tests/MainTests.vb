@@ -67,21 +67,29 @@ Public Class MainTests
             Assert.Same(V, M.Cascade(0)) : Assert.Equal(1, M.NextPane) : Assert.True(V.Visible)
             Raise(M.PictureBox1, "Click", EventArgs.Empty)
             Assert.Equal(M.Objects.DSOO(0).Id, M.Cascade(1).DRO.ID)
+            For I As Integer = 1 To 2 ' once its Viewer is closed, each click opens a live one
+                M.Cascade((M.NextPane + M.NCascade - 1) Mod M.NCascade).Close()
+                Raise(M.PictureBox1, "Click", EventArgs.Empty)
+                V = M.Cascade((M.NextPane + M.NCascade - 1) Mod M.NCascade)
+                Assert.True(V.DRO.ID = M.Objects.DSOO(0).Id AndAlso V.Visible AndAlso Not V.IsDisposed)
+            Next
         Finally
             M.CloseAll()
         End Try
     End Sub
 
     ' Answers each InputBox with the next entry from a timer, as a user would type it, and closes
-    ' any other modal window (ViewPlan).
+    ' any other modal window (ViewPlan). A box keeps its own entry, given again while it is still up,
+    ' so a tick that comes before it takes the click, or while it closes, cannot pass its entry on.
     Private Shared Function Answer(ByVal ParamArray Entries() As String) As Timer
-        Dim Q As New Queue(Of String)(Entries), T As New Timer With {.Interval = 100}
+        Dim Q As New Queue(Of String)(Entries), T As New Timer With {.Interval = 100}, Given As New Dictionary(Of Form, String)
         AddHandler T.Tick, Sub()
                                For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If Not (F.Modal AndAlso F.Visible) Then Continue For
+                                   If F.IsDisposed OrElse Not (F.Modal AndAlso F.Visible) Then Continue For
                                    Dim B = F.Controls.OfType(Of TextBox).FirstOrDefault()
-                                   If B Is Nothing OrElse Q.Count = 0 Then F.Close() : Continue For
-                                   B.Text = Q.Dequeue() : F.AcceptButton.PerformClick()
+                                   If B Is Nothing OrElse (Q.Count = 0 And Not Given.ContainsKey(F)) Then F.Close() : Continue For
+                                   If Not Given.ContainsKey(F) Then Given(F) = Q.Dequeue()
+                                   B.Text = Given(F) : F.AcceptButton.PerformClick()
                                Next
                            End Sub
         T.Start()
@@ -149,7 +157,7 @@ Public Class MainTests
         Dim S = My.Forms.Session, D = S.SessDate
         Try
             S.SessDate = #12/15/2026# : Moon.VcalFile = ""
-            Assert.Equal(FormatDateTime(#1/5/2027#, DateFormat.ShortDate) & " - " & FormatDateTime(#1/9/2027#, DateFormat.ShortDate), Moon.DarkCycle())
+            Assert.Equal(FormatDateTime(#1/4/2027#, DateFormat.ShortDate) & " - " & FormatDateTime(#1/8/2027#, DateFormat.ShortDate), Moon.DarkCycle())
             Assert.Equal(5, Split(Moon.VcalFile, "BEGIN:VEVENT").Length - 1)
             Assert.Equal(#12/15/2026#, S.SessDate)
         Finally
@@ -165,7 +173,22 @@ Public Class MainTests
             S.SessDate = #1/7/2027# : Assert.Equal(-3.0, CDbl(Moon.Get_Lunar_Session()))
             S.SessDate = #12/24/2026# : Assert.Equal(-2.0, CDbl(Moon.Get_Lunar_Session()))
             S.SessDate = #1/10/2027# : Assert.InRange(CDbl(Moon.Get_Lunar_Session()), S.DarkStart, 1.0)
-            S.SessDate = #1/4/2027# : Assert.InRange(CDbl(Moon.Get_Lunar_Session()), 1.0, S.DarkEnd)
+            S.SessDate = #1/3/2027# : Assert.InRange(CDbl(Moon.Get_Lunar_Session()), 1.0, S.DarkEnd)
+        Finally
+            S.SessDate = D
+        End Try
+    End Sub
+
+    ' The Viewer's moon is the session night's own: on 15 Dec 2026 at the Default site a Moon lit
+    ' 37-39 % sets near 22:48, and the chart's Moon.EL puts it up at 22:15 and down at 23:30.
+    <Fact> Public Sub MoonIsTheSessionNightsOwn()
+        Setup.Main()
+        Dim S = My.Forms.Session, D = S.SessDate
+        Try
+            S.SessDate = #12/15/2026#
+            Assert.InRange(CDbl(Moon.Get_Lunar_Session()) * 24, 22.5, 23.1)
+            Assert.InRange(Moon.Illum, 0.35, 0.42)
+            Assert.True(Moon.EL(22.25 / 24) > 0 And Moon.EL(23.5 / 24) < 0)
         Finally
             S.SessDate = D
         End Try

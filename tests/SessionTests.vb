@@ -102,6 +102,19 @@ Public Class SessionTests
         Assert.Equal(Cams(0).ExposeUntil, Cams(1).ExposeFrom, 9)
     End Sub
 
+    ' After the arrows change counts, switching targets puts each target's own counts into the boxes'
+    ' Values, which the arrows step from.
+    <Fact> Public Sub CountBoxesHoldTheShownTargetsCounts()
+        Plan("M31", "M33", "M1")
+        For T As Integer = 0 To 2
+            Run(S, "PictureBox" & (T + 1) & "_Click")
+            S.FCT1.UpButton() : S.FCT2.DownButton()
+            For I As Integer = 0 To 9
+                Assert.Equal(Cams(T).Filter(I).Count, CInt(CType(S.Controls.Find("FCT" & I, True)(0), NumericUpDown).Value))
+            Next
+        Next
+    End Sub
+
     ' P5: Override Start Time pins the current target's start; StartDelay moves it within its window
     ' and after the previous start; the previous target is cut to end by the pinned start.
     <Fact> Public Sub OverrideStartTimePinsTheStart()
@@ -110,13 +123,11 @@ Public Class SessionTests
         S.UseStartDelay.Checked = True : Run(S, "UseStartDelay_CheckedChanged")
         Assert.True(Cams(1).DelayStartTime)
         Dim Pin As Double = Cams(1).ExposeFrom + 6 * S.StartDelay.Increment
-        S.StartDelay.Value = Pin
-        Run(S, "StartDelay_ValueChanged")
+        For I As Integer = 1 To 6 : S.StartDelay.UpButton() : Next ' the arrows, as Mono raises them: ValueChanged only
         Assert.Equal(Pin, Cams(1).ExposeFrom, 9)
         Assert.StartsWith("Start at ", S.UseStartDelay.Text)
         Assert.Equal(Cams(1).ExposeUntil, Cams(2).ExposeFrom, 9)
-        S.StartDelay.Value = 0.5
-        Run(S, "StartDelay_ValueChanged")
+        S.StartDelay.Value = 0.5 ' a typed time
         Assert.Equal(Math.Max(S.Targets.DSOO(1).From, Cams(0).ExposeFrom), Cams(1).ExposeFrom, 9)
         Assert.InRange(Cams(0).ExposeUntil, 0, Cams(1).ExposeFrom)
         S.UseStartDelay.Checked = False : Run(S, "UseStartDelay_CheckedChanged")
@@ -165,10 +176,10 @@ Public Class SessionTests
         S.CreatePlan()
         Dim L = S.Plan.List(0), Names As String = "", Before As Double = 0
         For I As Integer = 0 To L.NSeries - 1 : Names &= L.Series(I).Filter : Next
-        Assert.Equal("GBLBGR", Names)
+        Assert.Equal("RGBLBGR", Names)
         Dim Over As Double = 1 + Camera.Overhead / 100, Colour As Double = (600 + Cam.Download2x2) * Over
-        For I As Integer = 0 To 1 : Before += L.Series(I).Count * Colour : Next
-        Dim Middle As Double = L.StartTime + (Before + L.Series(2).Count * (600 + Cam.Download1x1) * Over / 2) / 86400
+        For I As Integer = 0 To 2 : Before += L.Series(I).Count * Colour : Next
+        Dim Middle As Double = L.StartTime + (Before + L.Series(3).Count * (600 + Cam.Download1x1) * Over / 2) / 86400
         Assert.InRange((Middle - L.Transit) * 86400, -Colour, Colour)
     End Sub
 
@@ -205,6 +216,40 @@ Public Class SessionTests
         Finally
             Directory.Delete(D, True)
         End Try
+    End Sub
+
+    ' Export through its menu: the plan is written under the path the file dialog gives ("/" under Mono),
+    ' and that folder is kept for the next export.
+    <Fact> Public Sub ExportMenuWritesIntoTheChosenFolder()
+        Plan("M31")
+        Dim M = My.Forms.Main, Folder = M.SaveFileFolder, D = Path.Combine(Path.GetTempPath(), "SessionExport")
+        Dim T As New Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               Dim F = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(W) W.Modal AndAlso W.Visible)
+                               If F IsNot Nothing Then CameraSiteTests.Pick(F, Path.Combine(D, "Plan.txt"))
+                           End Sub
+        Directory.CreateDirectory(D)
+        Cam.Acquisition = "ACP"
+        Try
+            T.Start()
+            S.ExportToolStripMenuItem2.PerformClick()
+            Assert.True(File.Exists(Path.Combine(D, "Plan.txt")))
+            Assert.Equal(D & Path.DirectorySeparatorChar, M.SaveFileFolder)
+        Finally
+            T.Stop() : Directory.Delete(D, True)
+            M.SaveFileFolder = Folder : M.Export(M.Folder_Profiles & M.ProfileName & ".xml")
+        End Try
+    End Sub
+
+    ' The camera slots are not handed back, so a night's 31st add still gets one.
+    <Fact> Public Sub AddTakesCameraSlotsPastThirty()
+        Plan("M31")
+        Dim D = S.Targets.DSOO(0)
+        For I As Integer = 1 To 30
+            S.Remove(D)
+            Assert.True(S.Add(D))
+        Next
+        Assert.Equal(30, S.Targets.DSOO(0).CamIndex)
     End Sub
 
     ' P10-P13: Targets > Save writes Targets\<ids>.xml, Load adds each target back, Clear empties the list,

@@ -208,7 +208,7 @@ Partial Public Class Camera
         SaveFileDialog1.FileName = ""
         '
         If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            Dim Filename As String = SaveFileDialog1.FileName
+            Dim Filename As String = IO.Path.GetFileName(SaveFileDialog1.FileName)
             ' Strips the folder part. IndexOf is zero-based and Mid is one-based, so +2 starts
             ' just after the backslash. For example, "C:\Cams\Big.xml" becomes "Cams\Big.xml" and
             ' then "Big.xml".

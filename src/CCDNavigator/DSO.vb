@@ -35,7 +35,7 @@ Public Class DSO
         Dim C, Hmax, cosHmax As Double
         C = Sin(IIf(Criteria.UseAllCriteria, Criteria.MinElev, 0) * PI / 180) - _
             Sin(Observatory.Latitude * PI / 180) * Sin(DC * PI / 180)
-        cosHmax = Cos(IIf(Criteria.UseAllCriteria, Criteria.MinElev, 0) * PI / 180) * _
+        cosHmax = Cos(Observatory.Latitude * PI / 180) * _
             Cos(DC * PI / 180)
         If Observatory.Latitude >= 0 Then
             ' Only if the target culminates above the limit (0° unless all criteria apply);

@@ -190,7 +190,7 @@ Partial Public Class Main
         SaveFileDialog1.InitialDirectory = Folder_Profiles
         SaveFileDialog1.Filter = "XML files|*.xml"
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim FilName As String = SaveFileDialog1.FileName
+            Dim FilName As String = IO.Path.GetFileName(SaveFileDialog1.FileName)
             ' Keep only the file name. Mid is 1-based and IndexOf is 0-based, so +2 starts just
             ' past the backslash, e.g. "C:\p\b.xml" -> "p\b.xml" -> "b.xml". The chosen folder is
             ' dropped; the file is always saved in Folder_Profiles.

@@ -30,10 +30,10 @@ Partial Public Class Main
             For q = 0 To Objects.N_Obj - 1
                 If UCase(Objects.DSOO(q).Id) = s Then
                     ' Cascade holds Objects and is late-bound. A slot that is empty or whose
-                    ' DRO.ID call throws is skipped by the Catch.
+                    ' DRO.ID call throws is skipped by the Catch, and a closed one by IsDisposed.
                     For k = 0 To NCascade - 1
                         Try
-                            If Cascade(k).DRO.ID = Objects.DSOO(q).Id Then
+                            If Cascade(k).DRO.ID = Objects.DSOO(q).Id AndAlso Not Cascade(k).IsDisposed Then
                                 Cascade(k).Show()
                                 ' Setting TopMost to True and then False brings the viewer to the
                                 ' front without leaving it pinned above other windows.
@@ -79,7 +79,7 @@ Partial Public Class Main
                 If InStr(UCase(Objects.DSOO(q).Aliases), s + ";") > 0 Then
                     For k = 0 To NCascade - 1
                         Try
-                            If Cascade(k).DRO.ID = Objects.DSOO(q).Id Then
+                            If Cascade(k).DRO.ID = Objects.DSOO(q).Id AndAlso Not Cascade(k).IsDisposed Then
                                 Cascade(k).Show()
                                 Cascade(k).TopMost = True
                                 Cascade(k).TopMost = False
@@ -115,7 +115,7 @@ Partial Public Class Main
                 If InStr(UCase(Objects.DSOO(q).Aliases), UCase(FindString)) > 0 Then
                     For k = 0 To NCascade - 1
                         Try
-                            If Cascade(k).DRO.ID = Objects.DSOO(q).Id Then
+                            If Cascade(k).DRO.ID = Objects.DSOO(q).Id AndAlso Not Cascade(k).IsDisposed Then
                                 Cascade(k).Show()
                                 Cascade(k).TopMost = True
                                 Cascade(k).TopMost = False

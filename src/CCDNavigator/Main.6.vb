@@ -152,7 +152,7 @@ Partial Public Class Main
         '
         For i As Integer = 0 To NCascade - 1 Step 1
             Try
-                If Cascade(i).DRO.ID = Objects.DSOO(TargetRow + x).Id Then
+                If Cascade(i).DRO.ID = Objects.DSOO(TargetRow + x).Id AndAlso Not Cascade(i).IsDisposed Then
                     ' We have it, just show it
                     Cascade(i).Show()
                     Cascade(i).TopMost = True
@@ -241,7 +241,7 @@ Partial Public Class Main
         Dim i As Object
         For i = 0 To NCascade - 1
             Try
-                Cascade(i).Visible = True          ' Make them all visible
+                If Not Cascade(i).IsDisposed Then Cascade(i).Visible = True ' Make the open ones visible
             Catch ex As Exception
             End Try
         Next

@@ -215,8 +215,8 @@ Public Class Moon
 
     Public Shared Function Get_Lunar_Session() As Object
 
-        Get_Lunar_Data(My.Forms.Session.JDate())
-        Get_Lunar_Rise_Set(My.Forms.Session.JDate())
+        Get_Lunar_Data(My.Forms.Session.JDate() + 1)
+        Get_Lunar_Rise_Set(My.Forms.Session.JDate() + 1)
 
         Dim Rise1 As Object = MoonRise
         ' Moves a same-day rise from [0,1) into [1,2) so it can be compared with DarkEnd, which
@@ -233,13 +233,13 @@ Public Class Moon
         ' This call overwrites MoonRise, MoonSet, RA, DC and Illum, which is why Rise1, Set1 and
         ' Ill1 were copied first. Ill1 is the value left by the last Get_Lunar_Data inside the
         ' previous call.
-        Get_Lunar_Rise_Set(My.Forms.Session.JDate - 1)
+        Get_Lunar_Rise_Set(My.Forms.Session.JDate)
         Dim Rise2 As Object = MoonRise
         Dim Set2 As Object = MoonSet
         Dim Ill2 As Object = Illum
 
-        ' Rise2 and Set2 come from JDate - 1 and are tested on the evening scale (DarkStart to 1);
-        ' Rise1 and Set1 come from JDate and are tested on the after-midnight scale (1 to
+        ' Rise2 and Set2 come from JDate and are tested on the evening scale (DarkStart to 1);
+        ' Rise1 and Set1 come from JDate + 1 and are tested on the after-midnight scale (1 to
         ' DarkEnd). Events inside the dark window are tested before the never and always cases, so
         ' the branch order matters.
         If Rise2 > My.Forms.Session.DarkStart And Rise2 < 1 Then  'Rises tonight
@@ -292,7 +292,7 @@ Public Class Moon
             Illum = CDbl(Ill1)
         Else
             ' Reached when no rise or set time is 0 or more on either day. DC is left from the
-            ' JDate - 1 pass. At latitude 60, a DC below -30 keeps the Moon under the horizon all
+            ' JDate pass. At latitude 60, a DC below -30 keeps the Moon under the horizon all
             ' day. Both outcomes return -2; only Info differs.
             If My.Forms.Observatory.Latitude >= 0 Then
                 If DC < My.Forms.Observatory.Latitude - 90 Then
@@ -656,7 +656,7 @@ Public Class Moon
         ' wrapped back by one day.
         LT = IIf(LT > 1, LT - 1, LT)
         Dim HourAngle As Double, Declin As Double, RightAsc As Double, Temp(2) As Object
-        LDate = JD(DateAdd(DateInterval.Day, LT, My.Forms.Session.SessDate))
+        LDate = JD(DateAdd(DateInterval.Minute, 1440 * LT, My.Forms.Session.SessDate))
         Call Get_Lunar_Data(LDate) 'get moon position
         Temp = Precess(My.Forms.Session.SessDate, RA, DC)
         RightAsc = Temp(0)

@@ -176,7 +176,7 @@ Public Class Observatory
         SaveFileDialog1.InitialDirectory = Main.Folder_Sites
         SaveFileDialog1.Filter = "XML files|*.xml"
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Dim IOSiteName As String = SaveFileDialog1.FileName
+            Dim IOSiteName As String = IO.Path.GetFileName(SaveFileDialog1.FileName)
 
             ' Keeps the text after each backslash, e.g. "C:\Sites\Home.xml" becomes "Home.xml" and
             ' then "Home".

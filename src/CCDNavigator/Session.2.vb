@@ -69,8 +69,8 @@ Partial Public Class Session
         DarkStart = Sun.DarkStart
         SessStart = DarkStart
         Call Targets.Init()
-        ' Cameras must hold at least 30 elements.
-        For I As Integer = 0 To 29
+        ' Every one of the NumCameras slots that Add hands out gets a camera.
+        For I As Integer = 0 To NumCameras
             Dim X As New CamObj
             X.Init()
             Cameras(I) = X

@@ -20,9 +20,9 @@ Partial Public Class Session
                 If UCase(Targets.DSOO(x).Id) = s Then 'first try the easy match - matching ID
                     For i = 0 To Main.NCascade - 1
                         Try
-                            ' Slots can be empty or closed, so any exception here just skips that
-                            ' slot.
-                            If Main.Cascade(i).DRO.ID = Targets.DSOO(x).Id Then 'if the open DRO's target ID matches the one we're looking for, pop it to the top
+                            ' An empty slot throws and a closed one is disposed; either way that
+                            ' slot is skipped.
+                            If Main.Cascade(i).DRO.ID = Targets.DSOO(x).Id AndAlso Not Main.Cascade(i).IsDisposed Then 'if the open DRO's target ID matches the one we're looking for, pop it to the top
                                 Main.Cascade(i).Show()
                                 ' Setting TopMost to True and then back to False brings the window
                                 ' to the front without leaving it pinned above other windows.
@@ -65,7 +65,7 @@ Partial Public Class Session
                 If InStr(UCase(Targets.DSOO(x).Aliases), s + ";") > 0 Then 'next try a match against a full alias string
                     For i = 0 To Main.NCascade - 1
                         Try
-                            If Main.Cascade(i).DRO.ID = Targets.DSOO(x).Id Then 'if the open DRO's target ID matches the one we're looking for, pop it to the top
+                            If Main.Cascade(i).DRO.ID = Targets.DSOO(x).Id AndAlso Not Main.Cascade(i).IsDisposed Then 'if the open DRO's target ID matches the one we're looking for, pop it to the top
                                 Main.Cascade(i).Show()
                                 Main.Cascade(i).TopMost = True
                                 Main.Cascade(i).TopMost = False
@@ -99,7 +99,7 @@ Partial Public Class Session
                 If InStr(UCase(Targets.DSOO(x).Aliases), UCase(FindString)) > 0 Then 'lastly try a match against the find string (probably a partial alias)
                     For i = 0 To Main.NCascade - 1
                         Try
-                            If Main.Cascade(i).DRO.ID = Targets.DSOO(x).Id Then 'if the open DRO's target ID matches the one we're looking for, pop it to the top
+                            If Main.Cascade(i).DRO.ID = Targets.DSOO(x).Id AndAlso Not Main.Cascade(i).IsDisposed Then 'if the open DRO's target ID matches the one we're looking for, pop it to the top
                                 Main.Cascade(i).Show()
                                 Main.Cascade(i).TopMost = True
                                 Main.Cascade(i).TopMost = False
@@ -137,7 +137,7 @@ Partial Public Class Session
         CurrentTarget = x
         For i = 0 To Main.NCascade - 1
             Try
-                If Main.Cascade(i).DRO.ID = Targets.DSOO(CurrentTarget).Id Then
+                If Main.Cascade(i).DRO.ID = Targets.DSOO(CurrentTarget).Id AndAlso Not Main.Cascade(i).IsDisposed Then
                     Main.Cascade(i).Show()
                     Main.Cascade(i).TopMost = True
                     Main.Cascade(i).TopMost = False

@@ -59,18 +59,18 @@ Partial Public Class Session
             FCL7.Text = Camera.Filter(7).Name
             FCL8.Text = Camera.Filter(8).Name
             FCL9.Text = Camera.Filter(9).Name
-            ' Assigning a different Value raises FCT0_ValueChanged, which stores the count and
+            ' Assigning a different Value raises that box's ValueChanged, which stores the count and
             ' calls this method again. An unchanged value raises nothing, which ends the loop.
             FCT0.Value = TCam.Filter(0).Count
-            FCT1.Text = TCam.Filter(1).Count
-            FCT2.Text = TCam.Filter(2).Count
-            FCT3.Text = TCam.Filter(3).Count
-            FCT4.Text = TCam.Filter(4).Count
-            FCT5.Text = TCam.Filter(5).Count
-            FCT6.Text = TCam.Filter(6).Count
-            FCT7.Text = TCam.Filter(7).Count
-            FCT8.Text = TCam.Filter(8).Count
-            FCT9.Text = TCam.Filter(9).Count
+            FCT1.Value = TCam.Filter(1).Count
+            FCT2.Value = TCam.Filter(2).Count
+            FCT3.Value = TCam.Filter(3).Count
+            FCT4.Value = TCam.Filter(4).Count
+            FCT5.Value = TCam.Filter(5).Count
+            FCT6.Value = TCam.Filter(6).Count
+            FCT7.Value = TCam.Filter(7).Count
+            FCT8.Value = TCam.Filter(8).Count
+            FCT9.Value = TCam.Filter(9).Count
             Cycles.Visible = TCam.SeqType = "Shuffle"
             CycleCount.Visible = TCam.SeqType = "Shuffle"
             ' Setting this raises CycleCount_ValueChanged when it differs, as with FCT0 above.
@@ -80,7 +80,8 @@ Partial Public Class Session
     Private Sub UseStartDelay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UseStartDelay.Click
         Cameras(Targets.DSOO(CurrentTarget).CamIndex).DelayStartTime = UseStartDelay.Checked
         StartDelay.Visible = Cameras(Targets.DSOO(CurrentTarget).CamIndex).DelayStartTime
-        ' StartDelay_ValueChanged is wired to Click, so this assignment does not run its clamps.
+        ' This puts the target's own ExposeFrom in the box, which StartDelay_ValueChanged leaves
+        ' alone, so this assignment does not run its clamps.
         ' The Value must still lie within the control's Minimum and Maximum, or the assignment
         ' throws.
         StartDelay.Value = Cameras(Targets.DSOO(CurrentTarget).CamIndex).ExposeFrom
@@ -109,7 +110,12 @@ Partial Public Class Session
         DrawGraph()
     End Sub
 
-    Private Sub StartDelay_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartDelay.Click
+    Private Sub StartDelay_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartDelay.Click, StartDelay.ValueChanged
+        ' Only a change by the user runs this: the code's own assignments put the target's
+        ' ExposeFrom in the box, and the clamps below run while Clamping is set.
+        Static Clamping As Boolean
+        If Clamping Or StartDelay.Value = CDec(Cameras(Targets.DSOO(CurrentTarget).CamIndex).ExposeFrom) Then Exit Sub
+        Clamping = True
         ' Clamps run lower bounds first and upper bounds last, so when they conflict the upper
         ' bound wins. Example: From 20, previous ExposeFrom 21, Until 23; an entry of 19 becomes
         ' 20, then 21; an entry of 24 becomes 23.
@@ -128,6 +134,7 @@ Partial Public Class Session
                 And Cameras(Targets.DSOO(CurrentTarget + 1).CamIndex).DelayStartTime Then _
                 StartDelay.Value = Cameras(Targets.DSOO(CurrentTarget + 1).CamIndex).ExposeFrom
         End If
+        Clamping = False
         Cameras(Targets.DSOO(CurrentTarget).CamIndex).ExposeFrom = Convert.ToDouble(StartDelay.Value)
         UseStartDelay.Text = IIf(UseStartDelay.Checked, "Start at " & Convert.ToDouble(StartDelay.Value).ToLTUT, "Override Start Time")
         ' Only the last target is refilled here, up to its Until. Earlier targets keep their span

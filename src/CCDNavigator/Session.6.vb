@@ -231,10 +231,10 @@ Partial Public Class Session
                 If InStr(Fname, ".txt") > 0 Then
                     Fname = Fname.Substring(0, Len(Fname) - 4)
                 End If
-                ' Walks back to the last backslash so the chosen folder, with its trailing
-                ' backslash, is remembered in the profile for the next export.
+                ' Walks back to the last folder separator so the chosen folder, with its trailing
+                ' separator, is remembered in the profile for the next export.
                 i = Len(Fname)
-                Do Until Mid(Fname, i, 1) = "\" Or i <= 0
+                Do Until Mid(Fname, i, 1) = "\" Or Mid(Fname, i, 1) = IO.Path.DirectorySeparatorChar Or i <= 0
                     i = i - 1
                 Loop
                 Main.SaveFileFolder = Mid(Fname, 1, i)
