@@ -180,7 +180,8 @@ Public Class MainTests
     End Sub
 
     ' The Viewer's moon is the session night's own: on 15 Dec 2026 at the Default site a Moon lit
-    ' 37-39 % sets near 22:48, and the chart's Moon.EL puts it up at 22:15 and down at 23:30.
+    ' 37-39 % sets near 22:48, and the chart's Moon.EL puts it up at 22:15 and down at 23:30; after
+    ' midnight it follows the next morning's Moon.
     <Fact> Public Sub MoonIsTheSessionNightsOwn()
         Setup.Main()
         Dim S = My.Forms.Session, D = S.SessDate
@@ -189,6 +190,8 @@ Public Class MainTests
             Assert.InRange(CDbl(Moon.Get_Lunar_Session()) * 24, 22.5, 23.1)
             Assert.InRange(Moon.Illum, 0.35, 0.42)
             Assert.True(Moon.EL(22.25 / 24) > 0 And Moon.EL(23.5 / 24) < 0)
+            S.SessDate = #1/3/2027# ' rises at 05:02 the next morning
+            Assert.True(Moon.EL(1 + 4.5 / 24) < 0 And Moon.EL(1 + 5.5 / 24) > 0)
         Finally
             S.SessDate = D
         End Try

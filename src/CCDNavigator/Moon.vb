@@ -652,9 +652,8 @@ Public Class Moon
 
     Public Shared Function EL(ByVal LT As Double) As Double
         Dim LDate As Object
-        ' Overwrites the shared lunar globals. An LT above 1 is a time after midnight and is
-        ' wrapped back by one day.
-        LT = IIf(LT > 1, LT - 1, LT)
+        ' Overwrites the shared lunar globals. An LT above 1 is a time after midnight, on the
+        ' session's next day.
         Dim HourAngle As Double, Declin As Double, RightAsc As Double, Temp(2) As Object
         LDate = JD(DateAdd(DateInterval.Minute, 1440 * LT, My.Forms.Session.SessDate))
         Call Get_Lunar_Data(LDate) 'get moon position
