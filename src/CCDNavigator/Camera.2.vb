@@ -237,9 +237,9 @@ Partial Public Class Camera
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
         ds = New DataSet
 
-        ' Keeps the current name while resetting all other values, so the popup below can name the
+        ' Takes the name from the file while resetting all other values, so the popup below can name the
         ' profile that failed.
-        Init(CamName)
+        Init(System.IO.Path.GetFileNameWithoutExtension(CStr(XMLName)))
 
         Try
             ds.ReadXml(XMLName, XmlReadMode.ReadSchema)
