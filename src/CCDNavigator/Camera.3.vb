@@ -486,7 +486,10 @@ Partial Public Class Camera
             UpdateProperties()
             ' The file is named after CamName under the cameras folder, so renaming a camera
             ' writes a new file.
-            Export(Main.Folder_Cameras & CamName & ".xml")
+            If Not Export(Main.Folder_Cameras & CamName & ".xml") Then
+                PopUp.Launch("The camera profile could not be saved", Me.Location.X + Me.Size.Width / 2 - PopUp.Size.Width / 2, _
+                              Me.Location.Y + Me.Size.Height / 2 - PopUp.Size.Height / 2)
+            End If
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         End If
