@@ -268,15 +268,15 @@ Partial Public Class Camera
                             txt += FormatNumber(startCount, 0) + " target " + " " + FormatNumber(startTime / 60, 1) + " mins" + vbCrLf
                         End If
                         txt += vbCrLf
-                        txt += FormatNumber(slewTime, 0) + " slews " + "(" + FormatNumber(sumFlip, 0) + IIf(sumFlip = 1, " flip) ", " flips) ") + FormatNumber(sumSlewTime / 60, 1) + " mins " + "(" + FormatNumber(avgslew, 1) + " secs/slew) " + FormatNumber(100 * sumSlewTime / startTime, 1) + "%" + vbCrLf
-                        txt += FormatNumber(numSolve, 0) + " plate solves " + " " + FormatNumber(sumfsolve / 60, 1) + " mins " + "(" + FormatNumber(avgfsolve, 1) + " secs/solve) " + FormatNumber(100 * sumfsolve / startTime, 1) + "%" + vbCrLf
-                        txt += FormatNumber(numFocus, 0) + " focus runs " + " " + FormatNumber(sumFocus / 60, 1) + " mins " + "(" + FormatNumber(avgsgfocus, 1) + " secs/focus) " + FormatNumber(100 * sumFocus / startTime, 1) + "%" + vbCrLf
+                        txt += FormatNumber(slewTime, 0) + " slews " + "(" + FormatNumber(sumFlip, 0) + IIf(sumFlip = 1, " flip) ", " flips) ") + FormatNumber(sumSlewTime / 60, 1) + " mins " + "(" + FormatNumber(avgslew, 1) + " secs/slew) " + FormatNumber(IIf(startTime > 0, 100 * sumSlewTime / startTime, 0), 1) + "%" + vbCrLf
+                        txt += FormatNumber(numSolve, 0) + " plate solves " + " " + FormatNumber(sumfsolve / 60, 1) + " mins " + "(" + FormatNumber(avgfsolve, 1) + " secs/solve) " + FormatNumber(IIf(startTime > 0, 100 * sumfsolve / startTime, 0), 1) + "%" + vbCrLf
+                        txt += FormatNumber(numFocus, 0) + " focus runs " + " " + FormatNumber(sumFocus / 60, 1) + " mins " + "(" + FormatNumber(avgsgfocus, 1) + " secs/focus) " + FormatNumber(IIf(startTime > 0, 100 * sumFocus / startTime, 0), 1) + "%" + vbCrLf
                         txt += vbCrLf
-                        txt += FormatNumber(numguide, 0) + " guide star locates " + FormatNumber(sumguide / 60, 1) + " mins " + "(" + FormatNumber(avgguide, 1) + " secs/locate) " + FormatNumber(100 * sumguide / startTime, 1) + "%" + vbCrLf
-                        txt += FormatNumber(localnumguider, 0) + " guider starts " + " " + FormatNumber(localsumexposetime / 60, 1) + " mins " + "(" + FormatNumber(localavgexposetime, 1) + " secs/start) " + FormatNumber(100 * localsumexposetime / startTime, 1) + "%" + vbCrLf
+                        txt += FormatNumber(numguide, 0) + " guide star locates " + FormatNumber(sumguide / 60, 1) + " mins " + "(" + FormatNumber(avgguide, 1) + " secs/locate) " + FormatNumber(IIf(startTime > 0, 100 * sumguide / startTime, 0), 1) + "%" + vbCrLf
+                        txt += FormatNumber(localnumguider, 0) + " guider starts " + " " + FormatNumber(localsumexposetime / 60, 1) + " mins " + "(" + FormatNumber(localavgexposetime, 1) + " secs/start) " + FormatNumber(IIf(startTime > 0, 100 * localsumexposetime / startTime, 0), 1) + "%" + vbCrLf
                         ' avgexposure is in seconds and is divided by 60 for mins/frame.
-                        txt += FormatNumber(startSums, 0) + " frames " + " " + FormatNumber(totalexptime / 60, 1) + " mins " + "(" + FormatNumber(avgexposure / 60, 1) + " mins/frame) " + FormatNumber(100 * totalexptime / startTime, 1) + "%" + vbCrLf
-                        txt += FormatNumber(dloverhead, 0) + " downloads " + " " + FormatNumber(overhead / 60, 0) + " mins " + "(" + FormatNumber(avgdl, 1) + " secs/download) " + FormatNumber(100 * overhead / startTime, 1) + "%" + vbCrLf
+                        txt += FormatNumber(startSums, 0) + " frames " + " " + FormatNumber(totalexptime / 60, 1) + " mins " + "(" + FormatNumber(avgexposure / 60, 1) + " mins/frame) " + FormatNumber(IIf(startTime > 0, 100 * totalexptime / startTime, 0), 1) + "%" + vbCrLf
+                        txt += FormatNumber(dloverhead, 0) + " downloads " + " " + FormatNumber(overhead / 60, 0) + " mins " + "(" + FormatNumber(avgdl, 1) + " secs/download) " + FormatNumber(IIf(startTime > 0, 100 * overhead / startTime, 0), 1) + "%" + vbCrLf
                         txt += vbCrLf
                         If avgDL1x1 > 0 Then
                             txt += "1x1 download time " + FormatNumber(avgDL1x1, 1) + " secs" + vbCrLf
@@ -291,7 +291,7 @@ Partial Public Class Camera
                         txt += "Overhead " + FormatNumber(overheadpercent, 1) + "%" + vbCrLf
                         ' Cancel leaves the settings unchanged and leaves the handler, so later
                         ' sessions in the same file get no report.
-                        If MsgBox(txt, vbOKCancel, "Session Analysis Report") <> MsgBoxResult.Ok Then Exit Sub
+                        If MsgBox(txt, vbOKCancel, "Session Analysis Report") <> MsgBoxResult.Ok Then ccdap.close() : Exit Sub
                         If avgDL1x1 > 0 Then
                             Gui1x1Ohd.Value = avgDL1x1
                         End If
