@@ -64,7 +64,7 @@ Partial Public Class Camera
             Day = CInt(Mid(buffer, 1, 2))
             Month = CInt(Mid(buffer, 4, 2))
             Year = CInt(Mid(buffer, 7, 4)) - 2008
-            TotalSeconds = 86400 * (DateSerial(Year, Day, Month).ToOADate - 37032) ' number of seconds from January 1, Year2000 to today
+            TotalSeconds = 86400 * (DateSerial(Year, Month, Day).ToOADate - 37032) ' number of seconds from January 1, Year2000 to today
         End If
         ' get the hours, minutes, and seconds
         Hour = CInt(Mid(buffer, SecPos - 2, 2))
