@@ -314,7 +314,7 @@ Partial Class Constellation
         Me.C_Cha.Location = New System.Drawing.Point(12, 398)
         Me.C_Cha.Name = "C_Cha"
         Me.C_Cha.Size = New System.Drawing.Size(113, 17)
-        Me.C_Cha.TabIndex = 19
+        Me.C_Cha.TabIndex = 18
         Me.C_Cha.Tag = "#Cha#"
         Me.C_Cha.Text = "Cha (Chamaeleon)"
         Me.ToolTip1.SetToolTip(Me.C_Cha, "The Chamaeleon")
