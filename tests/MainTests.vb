@@ -159,6 +159,7 @@ Public Class MainTests
             S.SessDate = #12/15/2026# : Moon.VcalFile = ""
             Assert.Equal(FormatDateTime(#1/4/2027#, DateFormat.ShortDate) & " - " & FormatDateTime(#1/8/2027#, DateFormat.ShortDate), Moon.DarkCycle())
             Assert.Equal(5, Split(Moon.VcalFile, "BEGIN:VEVENT").Length - 1)
+            Assert.Equal("20270104T180959", CCDNavigator.Format.VcalDateTime(#1/4/2027#, (18 * 3600 + 9 * 60 + 59.7) / 86400)) ' seconds are cut, never 60
             Assert.Equal(#12/15/2026#, S.SessDate)
         Finally
             S.SessDate = D

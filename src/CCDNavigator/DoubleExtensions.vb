@@ -87,7 +87,7 @@ Module DoubleExtensions
         Dim Min As Object = Math.Floor(D_Time)
         D_Time = (600) * (D_Time - Min)
         Dim HStr, MStr, S As Object
-        Dim T As Object = Math.Floor(D_Time) / 10
+        Dim T As Object = Math.Floor(D_Time / 10)
         HStr = IIf(Hr < 10, "0" & FormatNumber(Hr, 0), FormatNumber(Hr, 0))
         MStr = IIf(Min < 10, ":0" & FormatNumber(Min, 0), ":" & FormatNumber(Min, 0))
         S = IIf(T < 10, ":0" & FormatNumber(T, 0), ":" & FormatNumber(T, 0))
