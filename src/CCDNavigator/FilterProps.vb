@@ -27,12 +27,17 @@ Public Class FilterProps
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Dim TypeIdx As Integer = FltrPriority.IndexOf(GuiFltrType.Text)
+        If GuiFltrType.Text.Length <> 1 OrElse TypeIdx < 0 Then
+            MsgBox("Filter type must be one letter of " & FltrPriority)
+            Exit Sub
+        End If
         NuFltrSlot = GuiFltrSlot.Value
         NuFltrName = GuiFltrName.Text
         ' The name box back colour carries the picked colour.
         NuFltrHue = GuiFltrName.BackColor
-        ' A type not in the string gives priority 0, which Mid$ rejects on the next Load.
-        NuFltrPriority = FltrPriority.IndexOf(GuiFltrType.Text) + 1
+        ' The type is checked above, so priority lies from 1 to 10, as Mid$ needs on the next Load.
+        NuFltrPriority = TypeIdx + 1
         MsgBox(NuFltrPriority.ToString)
         NuFltrBrtRefExp = GuiFltrBrtRefExp.Value
         NuFltrFntRefExp = GuiFltrFntRefExp.Value
