@@ -23,10 +23,10 @@ Partial Public Class Main
             DatSet.ReadXml(XMLName, XmlReadMode.ReadSchema)
         Catch ex As Exception
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(OurCulture)
-            ' A missing Default profile is recreated without a message; only a missing named
-            ' profile is reported.
+            ' A missing Default profile is recreated without a message; only a named profile that
+            ' cannot be read is reported.
             If XMLName.indexof("Default") < 0 Then
-                PopUp.Launch(ProfileName + " not found", Me.Location.X + Me.Size.Width / 2 - PopUp.Size.Width / 2, Me.Location.Y + Me.Size.Height / 2 - PopUp.Size.Height / 2)
+                PopUp.Launch("Could not read " & IO.Path.GetFileName(XMLName), Me.Location.X + Me.Size.Width / 2 - PopUp.Size.Width / 2, Me.Location.Y + Me.Size.Height / 2 - PopUp.Size.Height / 2)
             End If
             ' Reset every profile field to defaults and write Default.xml. Returning False tells
             ' callers not to load site and camera files by name.
@@ -45,6 +45,10 @@ Partial Public Class Main
         ' Columns are read by position, so their order must match the column order in Export
         ' exactly (0 ApVersion … 19 CheckVersion). Each row overwrites the same fields, so with
         ' several rows the last one wins.
+        Dim SavCnstln As Object = Constellation.CnstlnState
+        Dim SavClass As Object = Chooser.ClassState
+        Dim SavCatChoice As Object = Chooser.CatalogChoice
+        Dim SavCatState As Object = Chooser.CatalogState
         For Each Reader In DatSet.Tables(0).Rows
             Column0 = Reader(0)
             Try
@@ -74,6 +78,10 @@ Partial Public Class Main
                 PopUp.Launch("Format error in " + ProfileName + " profile", Me.Location.X + Me.Size.Width / 2 - PopUp.Size.Width / 2, Me.Location.Y + Me.Size.Height / 2 - PopUp.Size.Height / 2)
                 ' On a bad field, fall back to the same defaults as a missing file and overwrite
                 ' the Default profile, so the next start has a readable profile.
+                Constellation.CnstlnState = SavCnstln
+                Chooser.ClassState = SavClass
+                Chooser.CatalogChoice = SavCatChoice
+                Chooser.CatalogState = SavCatState
                 ProfileName = "Default"
                 StartX = 0
                 StartY = 0
