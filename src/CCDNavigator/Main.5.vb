@@ -75,8 +75,8 @@ Partial Public Class Main
             'SEARCH FOR ALIAS MATCH.
             For q = 0 To Objects.N_Obj - 1
                 ' An exact alias match needs the key followed by ";" somewhere in the alias list.
-                ' Any alias whose text ends with the key also matches this test.
-                If InStr(UCase(Objects.DSOO(q).Aliases), s + ";") > 0 Then
+                ' A ";" is put before the list so the key must also start an alias.
+                If InStr(";" + UCase(Objects.DSOO(q).Aliases), ";" + s + ";") > 0 Then
                     For k = 0 To NCascade - 1
                         Try
                             If Cascade(k).DRO.ID = Objects.DSOO(q).Id AndAlso Not Cascade(k).IsDisposed Then

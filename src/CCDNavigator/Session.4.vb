@@ -60,9 +60,9 @@ Partial Public Class Session
             Next
 
             For x = 0 To Targets.N_Obj - 1
-                ' The alias must be followed by ";", so s has to end where an alias entry ends,
-                ' not partway through one.
-                If InStr(UCase(Targets.DSOO(x).Aliases), s + ";") > 0 Then 'next try a match against a full alias string
+                ' The alias must be followed by ";" and a ";" is put before the list, so s has to
+                ' be a whole alias entry, not part of one.
+                If InStr(";" + UCase(Targets.DSOO(x).Aliases), ";" + s + ";") > 0 Then 'next try a match against a full alias string
                     For i = 0 To Main.NCascade - 1
                         Try
                             If Main.Cascade(i).DRO.ID = Targets.DSOO(x).Id AndAlso Not Main.Cascade(i).IsDisposed Then 'if the open DRO's target ID matches the one we're looking for, pop it to the top
