@@ -332,7 +332,7 @@ Partial Public Class Main
             Dim backslash As Object = files(i).LastIndexOf("\")
             FileName = files(i).Substring(backslash + 1, files(i).Length - (backslash + 1))
             FileCopy(SourceFolder, DestinationFolder, FileName)
-            If (i Mod CInt(total / 25)) = 0 Then
+            If (i Mod Max(1, CInt(total / 25))) = 0 Then
                 WaitScreen.PercentDone.Value = 100 * i / total
                 WaitScreen.Refresh()
                 System.Windows.Forms.Application.DoEvents()
@@ -374,7 +374,7 @@ Partial Public Class Main
             Dim backslash As Object = files(i).LastIndexOf("\")
             FileName = files(i).Substring(backslash + 1, files(i).Length - (backslash + 1))
             FileCopy(SourceFolder, DestinationFolder, FileName)
-            If (i Mod CInt(total / 25)) = 0 Then
+            If (i Mod Max(1, CInt(total / 25))) = 0 Then
                 WaitScreen.PercentDone.Value = 100 * i / total
                 WaitScreen.Refresh()
                 System.Windows.Forms.Application.DoEvents()
