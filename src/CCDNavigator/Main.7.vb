@@ -163,6 +163,8 @@ Partial Public Class Main
         End Try
         ' An empty response counts as a failed download.
         If FileLength = 0 Then
+            stream.Close()
+            fs.Close()
             Return False
         End If
         ' The wait screen only appears for files over 1024 bytes, but it is closed on every path
@@ -185,7 +187,9 @@ Partial Public Class Main
                 TotalBytesRead += BytesRead
                 If System.Environment.TickCount() > StartTick Then
                     ' Update every half second
-                    WaitScreen.PercentDone.Value = CInt(100 * TotalBytesRead / FileLength)
+                    If FileLength > 0 Then
+                        WaitScreen.PercentDone.Value = CInt(100 * TotalBytesRead / FileLength)
+                    End If
                     WaitScreen.Refresh()
                     Windows.Forms.Application.DoEvents()
                     Me.Refresh()
@@ -212,6 +216,8 @@ Partial Public Class Main
             Me.Show()
             Return True
         Catch ex As System.Exception
+            stream.Close()
+            fs.Close()
             WaitScreen.Close()
             MsgBox("Download error", MsgBoxStyle.OkOnly, "Thumbnail Installer")
             Return False
@@ -242,6 +248,8 @@ Partial Public Class Main
                         e.Extract(DstFldr, ExtractExistingFileAction.OverwriteSilently)
                     End If
                 Catch ex As System.Exception
+                    WaitScreen.Close()
+                    Return False
                 End Try
                 j = j + 1
 
@@ -361,6 +369,9 @@ Partial Public Class Main
 
             Return True
         Catch
+            stream.Close()
+            fs.Close()
+            WaitScreen.Close()
             Return False
         End Try
 
