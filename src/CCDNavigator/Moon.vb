@@ -223,9 +223,8 @@ Public Class Moon
         ' these tests expect to be above 1. A rise of -1 stays -1.
         If Rise1 >= 0 And Rise1 < 1 Then Rise1 += 1
 
-        ' MoonSet is always shifted by a day; a MoonSet of -1 becomes 0 and the next line then
-        ' makes it 1, so Set1 is never -1.
-        Dim Set1 As Object = MoonSet + 1
+        ' MoonSet gets the same shift as Rise1, from [0,1) into [1,2); a MoonSet of -1 stays -1.
+        Dim Set1 As Object = MoonSet
         If Set1 >= 0 And Set1 < 1 Then Set1 += 1
 
         Dim Ill1 As Object = Illum
