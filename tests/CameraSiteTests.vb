@@ -206,6 +206,9 @@ Public Class CameraSiteTests
         O.Longitude_E.PerformClick()
         Assert.Equal({6D, 8D}, {O.ObsZone.Minimum, O.ObsZone.Maximum})
         Assert.InRange(O.ObsZone.Value, 6D, 8D)
+        Assert.Equal(7D, O.ObsZone.Value) ' a zone left out of range becomes the nominal one
+        O.ObsZone.Value = 8 : O.LngDegs.Value = 119
+        Assert.Equal(8D, O.ObsZone.Value) ' a chosen zone still in range stays
     End Sub
 
     <Fact> Public Sub SiteSaveAsAndLoadKeepEveryValue()

@@ -67,7 +67,9 @@ Public Class Observatory
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         UpdateProperties()
         ' The file name is the window title, so OK writes Folder_Sites plus title plus .xml.
-        Export(Main.Folder_Sites & ObsName & ".xml")
+        If Not Export(Main.Folder_Sites & ObsName & ".xml") Then
+            PopUp.Launch("Cannot save " & ObsName, Location.X + Size.Width / 2 - PopUp.Size.Width / 2, Location.Y + Size.Height / 2 - PopUp.Size.Height / 2)
+        End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -83,9 +85,8 @@ Public Class Observatory
         UseDST = ObsDST.Checked
         TwilAng = ObsTwilight.Value
         DisplayUT = ShowUT.Checked
-        ' Arrays are references, so after this Horizon and L_Horiz are the same array until one is
-        ' reassigned.
-        Horizon = L_Horiz
+        ' Horizon receives a separate copy, so later edits to L_Horiz do not reach it.
+        Horizon = CType(L_Horiz.Clone(), Double())
     End Sub
     '
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
@@ -126,8 +127,7 @@ Public Class Observatory
         HorizGraph.Series("Horizon").Points.Clear()
         HorizGraph.Series("Min Elevation").Points.Clear()
         For i = 0 To 359
-            ' Copies element by element; once UpdateProperties has run, both names point to one
-            ' array, so this changes nothing.
+            ' Copies element by element, so the working copy starts from the committed horizon.
             L_Horiz(i) = Horizon(i)
             HorizGraph.Series("Horizon").Points.AddXY(i, L_Horiz(i))
             HorizGraph.Series("Min Elevation").Points.AddXY(i, Criteria.MinElev)
@@ -203,7 +203,7 @@ Public Class Observatory
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
         ' Resets to defaults first; a file with fewer than 360 horizon rows leaves the remaining
         ' azimuths at zero.
-        Init(ObsName)
+        Init(Path.GetFileNameWithoutExtension(CStr(XMLName)))
 
         ' restore saved site properties
         Dim XMLSet As New DataSet
@@ -306,16 +306,18 @@ Public Class Observatory
         ' Nominal zone from longitude: 75 W gives -5, so the zone may be -6..-4; 7 E gives 0, so
         ' -1..1. Limits are clamped to ±12.
         Dim DegsVal = IIf(Longitude_E.Checked, Math.Floor(LngDegs.Value / 15), -Math.Floor(LngDegs.Value / 15))
+        Dim ZoneVal = ObsZone.Value
         ObsZone.Maximum = IIf(DegsVal + 1 > 12, 12, DegsVal + 1)
         ObsZone.Minimum = IIf(DegsVal - 1 < -12, -12, DegsVal - 1)
-        If ObsZone.Value > DegsVal + 1 Or Zone < DegsVal - 1 Then ObsZone.Value = DegsVal
+        If ZoneVal > DegsVal + 1 Or ZoneVal < DegsVal - 1 Then ObsZone.Value = DegsVal
     End Sub
     '
     Private Sub Longitude_E_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Longitude_E.CheckedChanged
         Dim DegsVal = IIf(Longitude_E.Checked, Math.Floor(LngDegs.Value / 15), -Math.Floor(LngDegs.Value / 15))
+        Dim ZoneVal = ObsZone.Value
         ObsZone.Maximum = IIf(DegsVal + 1 > 12, 12, DegsVal + 1)
         ObsZone.Minimum = IIf(DegsVal - 1 < -12, -12, DegsVal - 1)
-        If ObsZone.Value > DegsVal + 1 Or Zone < DegsVal - 1 Then ObsZone.Value = DegsVal
+        If ZoneVal > DegsVal + 1 Or ZoneVal < DegsVal - 1 Then ObsZone.Value = DegsVal
     End Sub
     '
     Private Sub ClearButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
@@ -474,6 +476,7 @@ Public Class Observatory
                     ClearButton.Enabled = True
                     AzPosn.Enabled = True
                     ElPosn.Enabled = True
+                    OK_Button.Enabled = True
                     Refresh()
                     Exit Sub
                 End If
@@ -494,11 +497,12 @@ Public Class Observatory
                 ClearButton.Enabled = True
                 AzPosn.Enabled = True
                 ElPosn.Enabled = True
+                OK_Button.Enabled = True
                 Refresh()
                 Exit Do '(error reading the scope)
             End Try
             If AzCount < 0 Then
-                AzLast = 0
+                AzCount = 0
             ElseIf AzCount > 359 Then
                 AzCount = 359
             End If
@@ -564,9 +568,13 @@ Public Class Observatory
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             FileName = OpenFileDialog1.FileName
             If Not FileName = "" Then
-                FilePtr = File.Open(FileName, FileMode.Open)
+                FilePtr = File.Open(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 FileSize = FilePtr.Read(Buffer, 0, 1024)
                 FilePtr.Close()
+                If FileSize < 360 Then
+                    PopUp.Launch("Cannot read horizon file", Location.X + Size.Width / 2 - PopUp.Size.Width / 2, Location.Y + Size.Height / 2 - PopUp.Size.Height / 2)
+                    Exit Sub
+                End If
                 ' horizon file loaded, convert it
                 HorizGraph.Series("Horizon").Points.Clear()
                 HorizGraph.Series("Min Elevation").Points.Clear()
@@ -589,7 +597,7 @@ Public Class Observatory
         FileName = ""
         SaveFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Software Bisque\TheSky6"
         SaveFileDialog1.Filter = "HRZ files|*.hrz"
-        OpenFileDialog1.FileName = ""
+        SaveFileDialog1.FileName = ""
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             FileName = SaveFileDialog1.FileName
             If Not FileName = "" Then
@@ -627,6 +635,10 @@ Public Class Observatory
             PopUp.Launch("Cannot create TheSky6 StarChart object", Location.X + Size.Width / 2 - PopUp.Size.Width / 2, Location.Y + Size.Height / 2 - PopUp.Size.Height / 2)
             Exit Sub
         End Try
+        If Math.Abs(CDbl(Sky6sc.DocumentProperty(0))) >= 66 Then
+            PopUp.Launch("Latitude out of range", Location.X + Size.Width / 2 - PopUp.Size.Width / 2, Location.Y + Size.Height / 2 - PopUp.Size.Height / 2)
+            Exit Sub
+        End If
         ObsName = Sky6sc.DocumentProperty(63)
         Latitude = Sky6sc.DocumentProperty(0)
         Longitude = -Sky6sc.DocumentProperty(1) ' convert to local coords
@@ -641,8 +653,8 @@ Public Class Observatory
             Horizon(I) = 0
         Next I
         FSO = CreateObject("Scripting.FilesystemObject")
-        If FSO.FileExists(FileName) Then
-            FilePtr = File.Open(FileName, FileMode.Open)
+        If FSO.FileExists(FileName) AndAlso FileLen(FileName) >= 360 Then
+            FilePtr = File.Open(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             FileSize = FilePtr.Read(Buffer, 0, 1024)
             FilePtr.Close()
             ' horizon file loaded, convert it
