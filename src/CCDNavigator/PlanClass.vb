@@ -498,10 +498,11 @@ Public Class PlanClass
                     F.write(Seq)
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    F.close()
                     Return
                 End Try
                 F.close()
-                If Slot > 16 Then PopUp.Launch("Warning: Sequence was truncated to 16 slots", Main.Location.X + Main.Width / 2, Main.Location.Y + Main.Height / 2)
+                If Slot > 17 Then PopUp.Launch("Warning: Sequence was truncated to 16 slots", Main.Location.X + Main.Width / 2, Main.Location.Y + Main.Height / 2)
 
             Next
 
@@ -535,11 +536,14 @@ Public Class PlanClass
                 ' and DST 1 gives 0.9 + 4/24 = 1.067, which rolls to the next day at 0.067 (01:36
                 ' UT).
                 ST = List(it).StartTime - (Observatory.Zone + DST(Session.SessDate)) / 24
-                ' Only a forward roll past midnight is handled here; the date moves by one day and
-                ' the time is brought back below 1.
+                ' A roll past midnight in either direction moves the date by one day and brings
+                ' the time back into the range 0 to 1.
                 If ST >= 1 Then
                     SD = DateAdd(DateInterval.Day, 1, SD)
                     ST -= 1
+                ElseIf ST < 0 Then
+                    SD = DateAdd(DateInterval.Day, -1, SD)
+                    ST += 1
                 End If
 
                 Txt = "#waituntil 1, " + SD + " " + ST.ToHM + "  ; date and time in UTC" + ControlChars.CrLf
@@ -550,6 +554,7 @@ Public Class PlanClass
                     F.write(Txt)
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    F.close()
                     Return
 
                 End Try
@@ -576,6 +581,7 @@ Public Class PlanClass
                             F.write(Txt)
                         Catch ex As Exception
                             MsgBox(ex.Message)
+                            F.close()
                             Return
                         End Try
 
@@ -616,6 +622,7 @@ Public Class PlanClass
                     F.write(Txt)
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    F.close()
                     Return
                 End Try
 
