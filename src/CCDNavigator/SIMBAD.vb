@@ -22,6 +22,8 @@ Public Class SIMBAD
             ' the query, and %2B keeps the catalogue plus sign literal.
             If sMonthPos > 2 Then TargetN = "PK+" & Mid(TargetN, 3, sMonthPos - 2) & "%2B" & Mid(TargetN, sMonthPos + 2)
             If sYearPos > 2 Then TargetN = "PK+" & Mid(TargetN, 3, sYearPos - 2) & "-" & Mid(TargetN, sYearPos + 2)
+        Else
+            TargetN = Uri.EscapeDataString(TargetN)
         End If
 
         ' Now go to SIMBAD website 
@@ -32,6 +34,10 @@ Public Class SIMBAD
         Me.Cursor = Cursors.WaitCursor
         Me.SIMBAD_Browser.Navigate(url)
         Me.Show()
+    End Sub
+
+    Private Sub SIMBAD_Browser_DocumentCompleted(ByVal sender As System.Object, ByVal e As WebBrowserDocumentCompletedEventArgs) Handles SIMBAD_Browser.DocumentCompleted
+        Me.Cursor = Cursors.Default
     End Sub
 End Class
 End Namespace
