@@ -106,9 +106,9 @@ Module Utc
         ' The leftover fraction of a minute is scaled to tenths of a second, 60 times 10.
         a = 600 * (a - mins)
 
-        ' Seconds are cut to tenths, not rounded, so they never exceed 59.9 and never carry into
-        ' the minutes.
-        Dim secs As Object = Math.Floor(a) / 10
+        ' Seconds are cut to whole seconds, not rounded, so they never exceed 59 and never carry
+        ' into the minutes.
+        Dim secs As Object = Math.Floor(a / 10)
 
 
         Return IIf(d < 10, FMAGPABNHBFFEILAMEFPJGLDDAIADIKNOJLF.CKNGGOMDBBICDLDPHOHAMNIMDAMPBHMMHPPM(71636) & FormatNumber(d, 0), FormatNumber(d, 0)) &
