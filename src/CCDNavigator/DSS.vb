@@ -159,14 +159,17 @@ Public Class DSS
     End Sub
     ''' <summary>
     ''' Returns True only when at least one byte was written. The target file is created before the
-    ''' first read, so a failed transfer can leave an empty file behind.
+    ''' first read and is deleted again when the transfer fails.
     ''' </summary>
     Protected Function DownloadImage(ByVal url As String, ByVal destinationFile As String) As Boolean
+        Dim response As HttpWebResponse = Nothing
+        Dim fileStream As FileStream = Nothing
+        Dim downloaded As Boolean = False
         Try
             Dim request As HttpWebRequest = DirectCast(WebRequest.Create(url), HttpWebRequest)
-            Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+            response = DirectCast(request.GetResponse(), HttpWebResponse)
             Dim responseStream As Stream = response.GetResponseStream()
-            Dim fileStream As FileStream = System.IO.File.Open(destinationFile, FileMode.Create, FileAccess.Write)
+            fileStream = System.IO.File.Open(destinationFile, FileMode.Create, FileAccess.Write)
             Dim totalRead As Integer = 0
             Dim readBytes As Integer = 0
             Dim readBuffer As Byte() = New Byte(1024) {}
@@ -180,10 +183,15 @@ Public Class DSS
             If totalRead = 0 Then
                 Return False
             Else
+                downloaded = True
                 Return True
             End If
         Catch ex As Exception
             Return False
+        Finally
+            If fileStream IsNot Nothing Then fileStream.Close()
+            If response IsNot Nothing Then response.Close()
+            If Not downloaded AndAlso fileStream IsNot Nothing Then System.IO.File.Delete(destinationFile)
         End Try
     End Function
     ''' <summary>

@@ -135,12 +135,15 @@ Public Class DSS_GUI
     '--------------------- Download the GIF image from the URL ------------------------------
     '--------------------- Download the GIF image from the URL ------------------------------
     Protected Function DownloadImage(ByVal url As String, ByVal destinationFile As String) As Boolean
+        Dim myWebResponse As HttpWebResponse = Nothing
+        Dim localFileStream As IO.FileStream = Nothing
+        Dim downloaded As Boolean = False
         Try
             Dim myWebRequest As HttpWebRequest = HttpWebRequest.Create(url)
-            Dim myWebResponse As HttpWebResponse = myWebRequest.GetResponse()
+            myWebResponse = myWebRequest.GetResponse()
             Dim responseStream As IO.Stream = myWebResponse.GetResponseStream
 
-            Dim localFileStream As IO.FileStream = IO.File.Open(destinationFile, IO.FileMode.Create, IO.FileAccess.Write)
+            localFileStream = IO.File.Open(destinationFile, IO.FileMode.Create, IO.FileAccess.Write)
             Dim byteSize As Integer
             Dim totalSize As Integer = 0
             Dim downBuffer(1024) As Byte
@@ -156,17 +159,22 @@ Public Class DSS_GUI
             responseStream.Close()
             localFileStream.Close()
 
-            ' An empty response counts as a failure, but the zero-length file made by
-            ' FileMode.Create stays on disk.
+            ' An empty response counts as a failure, and the zero-length file made by
+            ' FileMode.Create is removed.
             If totalSize = 0 Then
                 Return False
             Else
+                downloaded = True
                 Return True
             End If
 
         Catch ex As Exception
             ' Any network or file error is reported only as False.
             Return False
+        Finally
+            If localFileStream IsNot Nothing Then localFileStream.Close()
+            If myWebResponse IsNot Nothing Then myWebResponse.Close()
+            If Not downloaded AndAlso localFileStream IsNot Nothing Then IO.File.Delete(destinationFile)
         End Try
     End Function
 
