@@ -99,6 +99,7 @@ Partial Public Class Form1
             GUI_Plan_Remaining.Text = Format_HM(Plan_Remaining)
         End If
         'Displays each target's information in the GUI
+        Dim Old_Image As Image = GUI_Picture.Image
         If Target_Count > 0 Then
             'Draws picture for each object
             If oFS.FileExists(DSS_Folder & "\" & Catalog_ID(Target_List(Target)) & ".gif") Then
@@ -248,6 +249,7 @@ Partial Public Class Form1
             In_FOV_Event.Enabled = False
             Lun_Sep.Text = ""
         End If
+        If Old_Image IsNot Nothing AndAlso Old_Image IsNot GUI_Picture.Image Then Old_Image.Dispose()
         WindowState = FormWindowState.Normal
         TopMost = False
     End Sub
