@@ -23,6 +23,7 @@ Partial Public Class Form1
         Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
 
         file2 = oFS.OpenTextFile(Name)
+        Try
         While Not file2.AtEndOfStream
             ' Keys are matched at position 1, so "Size = " does not catch "MaxSize = " lines.
             F_L_line = file2.readline
@@ -163,11 +164,13 @@ Partial Public Class Form1
                 Site_Horizon(FL_index) = Trim(Mid(F_L_line, 18))
             End If
         End While
+        Finally
         ' The file is closed before the culture is switched back.
         file2.close()
 
         ' The culture saved at the start is restored by name.
         Thread.CurrentThread.CurrentCulture = New CultureInfo(DaCulture)
+        End Try
 
     End Sub
 #End Region
