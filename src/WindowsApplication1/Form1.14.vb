@@ -14,6 +14,7 @@ Partial Public Class Form1
         Dim DSE_DataSet As New DataSet()
         Dim dRow As DataRow
 
+        Try
         Dim Offset As Object = 1.35792468
         DSE_DataSet.ReadXml(Name + ".xml", XmlReadMode.ReadSchema)
         ' Only the last header row is kept.
@@ -42,7 +43,9 @@ Partial Public Class Form1
             Offset = 3 * (Offset - Math.Floor(Offset))
         Next dRow
         DSE_DataSet.Dispose()
+        Finally
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(DaCulture)
+        End Try
     End Sub
     Public Sub Get_Catalog(ByVal Name)
 
@@ -93,6 +96,7 @@ Partial Public Class Form1
         Dim XX As Object, I As Object
         Dim SESSION_DataSet As New DataSet()
         Dim SESSION_DataTable As DataTable = New DataTable
+        SESSION_DataTable.Locale = New System.Globalization.CultureInfo("en-US")
 
 
         SESSION_DataTable.Columns.Add(New DataColumn("STARTDATE"))
@@ -173,6 +177,7 @@ Partial Public Class Form1
         DaCulture = Globalization.CultureInfo.CurrentCulture.ToString
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
 
+        Try
         SESSION_DataSet.ReadXml(NAME + ".xml", XmlReadMode.ReadSchema)
 
         Dim dRow As DataRow
@@ -198,8 +203,9 @@ Partial Public Class Form1
 
         Next
         SESSION_DataSet.Dispose()
-
+        Finally
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(DaCulture)
+        End Try
 
     End Sub
 
