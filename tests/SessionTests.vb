@@ -176,10 +176,10 @@ Public Class SessionTests
         S.CreatePlan()
         Dim L = S.Plan.List(0), Names As String = "", Before As Double = 0
         For I As Integer = 0 To L.NSeries - 1 : Names &= L.Series(I).Filter : Next
-        Assert.Equal("RGBLBGR", Names)
+        Assert.Equal("GBLBGR", Names)
         Dim Over As Double = 1 + Camera.Overhead / 100, Colour As Double = (600 + Cam.Download2x2) * Over
-        For I As Integer = 0 To 2 : Before += L.Series(I).Count * Colour : Next
-        Dim Middle As Double = L.StartTime + (Before + L.Series(3).Count * (600 + Cam.Download1x1) * Over / 2) / 86400
+        For I As Integer = 0 To 1 : Before += L.Series(I).Count * Colour : Next
+        Dim Middle As Double = L.StartTime + (Before + L.Series(2).Count * (600 + Cam.Download1x1) * Over / 2) / 86400
         Assert.InRange((Middle - L.Transit) * 86400, -Colour, Colour)
     End Sub
 
@@ -197,17 +197,17 @@ Public Class SessionTests
             X.ReadXml(N & ".xml", XmlReadMode.ReadSchema)
             Dim R = X.Tables(0).Rows
             Assert.Equal(12, R.Count)
-            Assert.Equal({M31.StartDate.ToShortDateString, "18:14", "0", "M31", FormatNumber(M31.RA, 8), "0.0", "1", "0", "L", "600", "1", "10"}, _
+            Assert.Equal({M31.StartDate.ToShortDateString, "18:12", "0", "M31", FormatNumber(M31.RA, 8), "0.0", "1", "0", "L", "600", "1", "10"}, _
                          {R(0)("STARTDATE"), R(0)("STARTTIME"), R(0)("TARGET"), R(0)("ID"), R(0)("RA"), R(0)("ANGLE"), R(0)("REPEAT"), R(0)("FRAME"), R(0)("FILTER"), R(0)("EXPOSURE"), R(0)("BINNING"), R(0)("COUNT")})
-            Assert.Equal({#12/16/2026#.ToShortDateString, "00:55", "2", "M1", "3", "R", "2", "3"}, _
+            Assert.Equal({#12/16/2026#.ToShortDateString, "00:53", "2", "M1", "3", "R", "2", "3"}, _
                          {R(11)("STARTDATE"), R(11)("STARTTIME"), R(11)("TARGET"), R(11)("ID"), R(11)("FRAME"), R(11)("FILTER"), R(11)("BINNING"), R(11)("COUNT")})
             Assert.False(X.Tables(0).Columns.Contains("GUIDE"))
 
             Cam.Acquisition = "ACP" : P.Export(N)
             Dim A = File.ReadAllLines(N & ".txt")
-            Assert.Equal("#waituntil 1, " & #12/15/2026# & " 23:14  ; date and time in UTC", A(0))
+            Assert.Equal("#waituntil 1, " & #12/15/2026# & " 23:12  ; date and time in UTC", A(0))
             Assert.Equal({"#interval 600", "#binning 1", "#repeat 10", "#posang 0.0", "#filter L", "M31" & vbTab & M31.RA.ToRA & vbTab & M31.DC.ToDEC}, A.Skip(2).Take(6).ToArray())
-            Assert.Equal("#waituntil 1, " & #12/16/2026# & " 05:55  ; date and time in UTC", A(52))
+            Assert.Equal("#waituntil 1, " & #12/16/2026# & " 05:53  ; date and time in UTC", A(52))
 
             Cam.Acquisition = "MaximDL" : P.Export(N)
             Assert.Equal({"1,X,0,0,1,600,1,10", "2,X,3,0,2,600,2,3", "3,X,2,0,3,600,2,3", "4,X,1,0,4,600,2,3", "Order,1", "Delay,5", "StartDelay,0", "LockRepeat,0", "LockScript,0", "RepeatAll,0", "ScriptAll,"""""}, _

@@ -83,7 +83,7 @@ Public Class Sun
         ' latitude. For example, latitude 52 and DC 23.4 give 23.4 - 38 = -14.6, so a TwilAng of
         ' -18 becomes -14. The raised value is written back to Observatory.TwilAng, so later calls
         ' see it.
-        equ = Observatory.TwilAng * PI / 180 - Math.Sin(Observatory.Latitude * PI / 180) * Math.Sin(DC * PI / 180)
+        equ = Math.Sin(Observatory.TwilAng * PI / 180) - Math.Sin(Observatory.Latitude * PI / 180) * Math.Sin(DC * PI / 180)
         y = Math.Cos(Observatory.Latitude * PI / 180) * Math.Cos(DC * PI / 180)
         If y = 0 Then
             ' With no solution, both ends fall on solar midnight (transit + 180 degrees), so the

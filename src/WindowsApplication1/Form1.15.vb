@@ -198,7 +198,7 @@ Partial Public Class Form1
         End If
 
         'Now compute local twilight in hours from midnight
-        COSY = Site_Twilight * PI / 180 - Sin(Site_Latitude * PI / 180) * Sin(Sun_DEC * PI / 180) 'Top
+        COSY = Sin(Site_Twilight * PI / 180) - Sin(Site_Latitude * PI / 180) * Sin(Sun_DEC * PI / 180) 'Top
         COSX = Cos(Site_Latitude * PI / 180) * Cos(Sun_DEC * PI / 180) 'Bottom
 
         ' When twilight depth is never reached, both dark times are set to the same value, which
