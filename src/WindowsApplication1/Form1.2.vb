@@ -18,7 +18,7 @@ Partial Public Class Form1
     '#############################  DECLARE GENERAL VARIABLES ###############################
     '########################################################################################
 
-    Public ApVersion = My.Application.Info.Version.Major.ToString & "." & FormatNumber(My.Application.Info.Version.Minor) & "." & My.Application.Info.Version.Build.ToString
+    Public ApVersion = My.Application.Info.Version.Major.ToString & "." & My.Application.Info.Version.Minor.ToString & "." & My.Application.Info.Version.Build.ToString
 
     ''' <summary>
     ''' StartupPath is the folder holding the executable, so Resources is found next to the program
