@@ -131,6 +131,10 @@ Partial Public Class Form1
         Refresh_GUI()
         ' The table is disposed only after the modal dialog has closed and the main form has been
         ' refreshed, so the grid never shows a disposed table.
+        Targ_List.DataGridView1.DataSource = Nothing
+        For Each row As DataRow In dt.Rows
+            If Not IsDBNull(row("IMAGE")) Then CType(row("IMAGE"), Image).Dispose()
+        Next
         dt.Dispose()
 
     End Sub
