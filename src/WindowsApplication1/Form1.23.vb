@@ -54,7 +54,7 @@ Partial Public Class Form1
             ' for half) and widen by 1/cos(dec). For example, 36 arcmin at dec 60 gives 36 /
             ' (15*60*2*0.5) = 0.04 h.
             X1 = TRA - (Min_FOV / (15 * 60 * 2 * Math.Cos(Cnv_Rad * TDC)))
-            X2 = TRA + ((Min_FOV) / (60 * 2))
+            X2 = TRA + (Min_FOV / (15 * 60 * 2 * Math.Cos(Cnv_Rad * TDC)))
             ' The RA window is kept within 0..24 hours and increasing, and wraps past 0h.
             If X1 < 0 Then X1 = X1 + 24.0
             If X2 < X1 Then X2 = X2 + 24.0
