@@ -101,7 +101,7 @@ Partial Public Class Form1
                                     Catalog_LRGBH(Target_List(i), 2) = 1
                                     Catalog_LRGBH(Target_List(i), 3) = 1
                                     Catalog_LRGBH(Target_List(i), 4) = 0
-                                    Catalog_N_Cycles(Target_List(i)) = Math.Floor((Catalog_Until(Target_List(i)) - t) * (1 - (Catalog_Overhead(Target_List(i)) / 100)) / ((Catalog_L_Secs(Target_List(i)) + Catalog_Dnld(Target_List(i), Catalog_L_Bin(Target_List(i)) - 1) + Catalog_R_Secs(Target_List(i)) + Catalog_Dnld(Target_List(i), Catalog_RGB_Bin(Target_List(i)) - 1) + Catalog_G_Secs(Target_List(i)) + Catalog_B_Secs(Target_List(i)) + Catalog_Dnld(Target_List(i), Catalog_RGB_Bin(Target_List(i)) - 1)) / 86400))
+                                    Catalog_N_Cycles(Target_List(i)) = Math.Floor((Catalog_Until(Target_List(i)) - t) * (1 - (Catalog_Overhead(Target_List(i)) / 100)) / ((Catalog_L_Secs(Target_List(i)) + Catalog_Dnld(Target_List(i), Catalog_L_Bin(Target_List(i)) - 1) + Catalog_R_Secs(Target_List(i)) + Catalog_G_Secs(Target_List(i)) + Catalog_B_Secs(Target_List(i)) + 3 * Catalog_Dnld(Target_List(i), Catalog_RGB_Bin(Target_List(i)) - 1)) / 86400))
                                 Else
                                     ' Half the usable time goes to whole RGB sets and luminance
                                     ' fills the rest. Math.Round means the RGB half can overrun
