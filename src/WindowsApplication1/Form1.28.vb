@@ -470,8 +470,8 @@ Partial Public Class Form1
                     Dec_radian = Target_DC * PI / 180
                     Stardec_radian = DEC * PI / 180
                     deltaRA_radian = (RA - Target_RA) * 15 * PI / 180
-                    arc = Acos(Math.Sin(Dec_radian) * Math.Sin(Stardec_radian) + Math.Cos(Dec_radian) * Math.Cos(Stardec_radian) * Math.Cos(deltaRA_radian))
-                    Sarc = Asin(Math.Cos(Stardec_radian) * Math.Sin(deltaRA_radian) / Math.Sin(arc))
+                    arc = Acos(Max(-1.0, Min(1.0, CDbl(Math.Sin(Dec_radian) * Math.Sin(Stardec_radian) + Math.Cos(Dec_radian) * Math.Cos(Stardec_radian) * Math.Cos(deltaRA_radian)))))
+                    Sarc = If(Math.Sin(arc) = 0, 0.0, Asin(Max(-1.0, Min(1.0, CDbl(Math.Cos(Stardec_radian) * Math.Sin(deltaRA_radian) / Math.Sin(arc))))))
                     Angle = Sarc * 180 / PI
                     If Dec_radian > Stardec_radian Then Angle = 180 - Angle
                     Angle = Range(Angle)
