@@ -57,7 +57,7 @@ Partial Public Class Form1
             ' Atan(Y / X) alone spans only -pi/2 to pi/2, so left half-plane points are shifted by
             ' pi. For X = -1, Y = 1, -pi/4 + pi gives 3pi/4.
             Atan2 = Atan(Y / X)
-            If X < 0 And Y > 0 Then Atan2 = Atan2 + Math.PI
+            If X < 0 And Y >= 0 Then Atan2 = Atan2 + Math.PI
             If X < 0 And Y < 0 Then Atan2 = Atan2 - Math.PI
         End If
     End Function
