@@ -26,8 +26,8 @@ Partial Public Class Form1
         Dim Content$
         Content = ""
         If oFS.FileExists(MyTargets_File) Then Content = My.Computer.FileSystem.ReadAllText(MyTargets_File)
-        ' Skips the append when the ID text already occurs anywhere in the file.
-        If InStr(Content, (Catalog_ID(Target_List(Target)))) = 0 Then
+        ' Skips the append when the ID already occurs as a whole line of the file.
+        If InStr(vbCrLf + Content + vbCrLf, vbCrLf + Catalog_ID(Target_List(Target)) + vbCrLf) = 0 Then
             My.Computer.FileSystem.WriteAllText(MyTargets_File, Catalog_ID(Target_List(Target)) + vbCrLf, True)
         End If
     End Sub
@@ -110,7 +110,7 @@ Partial Public Class Form1
             code = Encode_Name(Catalog_ID(j))
             ' Encoded copies go to an "Encoded" folder that sits beside DSS_Folder.
             If File.Exists(DSS_Folder + "\..\Encoded\" + code + ".jpg") Then MsgBox(Catalog_ID(j) + " " + code + " already used")
-            If File.Exists(DSS_Folder + "\" + Catalog_ID(j) + ".jpg") Then
+            If File.Exists(DSS_Folder + "\" + Catalog_ID(j) + ".jpg") AndAlso Not File.Exists(DSS_Folder + "\..\Encoded\" + code + ".jpg") Then
                 File.Copy(DSS_Folder + "\" + Catalog_ID(j) + ".jpg", DSS_Folder + "\..\Encoded\" + code + ".jpg")
                 GUI_Object.Text = Catalog_ID(j)
             End If
@@ -147,7 +147,7 @@ Partial Public Class Form1
         Angle_Dec_2 = DC2 * pi / 180
         ' One hour of RA is 15 degrees.
         Delta_RA = (RA2 - RA1) * 15 * pi / 180
-        Distance_Rad = Acos(Sin(Angle_Dec_1) * Sin(Angle_Dec_2) + Cos(Angle_Dec_1) * Cos(Angle_Dec_2) * Cos(Delta_RA))
+        Distance_Rad = Acos(Min(1.0, Max(-1.0, Sin(Angle_Dec_1) * Sin(Angle_Dec_2) + Cos(Angle_Dec_1) * Cos(Angle_Dec_2) * Cos(Delta_RA))))
         Angle_Pa = Distance_Rad * 180 / pi
         Distance = Angle_Pa
     End Function
