@@ -26,6 +26,7 @@ Partial Public Class Form1
             MyFile.Write(Mytext)
         Catch ex As Exception
             MsgBox(ex.Message)
+            MyFile.Close()
             Return False
         End Try
         MyFile.Close()
@@ -208,10 +209,11 @@ Partial Public Class Form1
                     MyFile.write(Mytext)
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    MyFile.Close()
                     Return False
                 End Try
                 MyFile.Close()
-                If Sequence > 16 Then
+                If Sequence > 17 Then
                     MsgBox("Warning: Sequence was truncated to 16 slots")
                 End If
             Next c
@@ -239,6 +241,7 @@ Partial Public Class Form1
                     MyFile.write(Mytext)
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    MyFile.Close()
                     Return False
                 End Try
                 ' The ACP script has no repeat-all directive here, so the whole set list is
@@ -259,6 +262,7 @@ Partial Public Class Form1
                             MyFile.write(Mytext)
                         Catch ex As Exception
                             MsgBox(ex.Message)
+                            MyFile.Close()
                             Return False
                         End Try
                     Next c
