@@ -34,9 +34,9 @@ Partial Public Class Form1
             k = 0
             ' to preserve only target numbers [xxxx] with [] around
             MyTargets_LinesOut = ""
-            ' Wraps each line in brackets, so "12" CRLF "34" CRLF becomes "[12][34]". A last line
-            ' with no CR after it gets no closing bracket and never matches. An empty file matches
-            ' nothing.
+            ' Wraps each line in brackets, so "12" CRLF "34" CRLF becomes "[12][34]". LF-only
+            ' endings and a last line with no line break after it are closed too. An empty file
+            ' matches nothing.
             For k = 1 To Len(vSource)
                 If k = 1 Then
                     MyTargets_LinesOut = MyTargets_LinesOut + "["
@@ -44,6 +44,9 @@ Partial Public Class Form1
                 If Mid(vSource, k, 1) = vbCr Then
                     MyTargets_LinesOut = MyTargets_LinesOut + "]"
                 ElseIf Mid(vSource, k, 1) = vbLf Then
+                    If k = 1 OrElse Mid(vSource, k - 1, 1) <> vbCr Then
+                        MyTargets_LinesOut = MyTargets_LinesOut + "]"
+                    End If
                     If k < Len(vSource) Then
                         MyTargets_LinesOut = MyTargets_LinesOut + "["
                     End If
@@ -51,6 +54,11 @@ Partial Public Class Form1
                     MyTargets_LinesOut = MyTargets_LinesOut + Mid(vSource, k, 1)
                 End If
             Next
+            If Len(vSource) > 0 Then
+                If Mid(vSource, Len(vSource), 1) <> vbCr And Mid(vSource, Len(vSource), 1) <> vbLf Then
+                    MyTargets_LinesOut = MyTargets_LinesOut + "]"
+                End If
+            End If
             vSource = MyTargets_LinesOut
             ' to select only targets currently visible
             For k = 0 To DSE_N_Objs - 1
