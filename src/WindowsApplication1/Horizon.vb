@@ -204,6 +204,7 @@ Public Class Horizon
                 Ok_Button.Enabled = True
                 Cancel_Button.Enabled = True
                 Refresh()
+                BusyFlag = False
                 Exit Do
             End Try
 
@@ -269,6 +270,10 @@ Public Class Horizon
         BusyFlag = False
     End Sub
 
+    Private Sub Horizon_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If BusyFlag = True Then e.Cancel = True
+    End Sub
+
     Private Sub Import_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Import.Click
         Dim Status
         Dim MyChar As Byte() = New Byte(1024) {}
@@ -289,6 +294,10 @@ Public Class Horizon
             ' of them, so whatever header comes before it is skipped.
             Status = fpoint.Read(MyChar, 0, 1024)
             fpoint.Close()
+            If Status < 360 Then
+                MsgBox("Not a horizon file")
+                Exit Sub
+            End If
             FxChart.OpenData(SoftwareFX.ChartFX.Lite.COD.Values, 1, 360)
             For iaz = 0 To 359
                 ' Each byte holds elevation in half degrees. For example, a byte of 60 gives 30°.
@@ -322,7 +331,7 @@ Public Class Horizon
                 ' in one byte.
                 MyChar(iaz + 7) = Math.Round(2 * FxChart.Value(0, iaz))
             Next
-            fpoint = System.IO.File.Open(FileName, IO.FileMode.OpenOrCreate)
+            fpoint = System.IO.File.Open(FileName, IO.FileMode.Create)
             fpoint.Write(MyChar, 0, 367)
             fpoint.Close()
         End If
