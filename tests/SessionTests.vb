@@ -49,7 +49,7 @@ Public Class SessionTests
         Return S.Cameras(S.Targets.DSOO(I).CamIndex)
     End Function
 
-    ' P1: a Viewer per target in Main's ring of panes (12 targets wrap it), 5 thumbnails a page, the chart.
+    ' A Viewer per target in Main's ring of panes (12 targets wrap it), 5 thumbnails a page, the chart.
     <Fact> Public Sub SessionLoadOpensTheTargetsAndDrawsThePage()
         Plan("M31", "M33", "M45", "M1", "M42", "NGC2244", "M81", "3C273", "M51", "M57", "M27", "NGC7000")
         S.CloseAllToolStripMenuItem.PerformClick()
@@ -66,7 +66,7 @@ Public Class SessionTests
         Assert.False(M.Cascade(1).Visible)
     End Sub
 
-    ' P2: First/Previous/Next/Last page by fives; a thumbnail opens its target's Viewer.
+    ' First/Previous/Next/Last page by fives; a thumbnail opens its target's Viewer.
     <Fact> Public Sub PagesAndThumbnailsOpenTargets()
         Plan("M31", "M33", "M45", "M1", "M42", "NGC2244", "M81", "3C273", "M51", "M57", "M27", "NGC7000")
         S.RowLast.PerformClick()
@@ -115,7 +115,7 @@ Public Class SessionTests
         Next
     End Sub
 
-    ' P5: Override Start Time pins the current target's start; StartDelay moves it within its window
+    ' Override Start Time pins the current target's start; StartDelay moves it within its window
     ' and after the previous start; the previous target is cut to end by the pinned start.
     <Fact> Public Sub OverrideStartTimePinsTheStart()
         Plan("M31", "M33", "M1")
@@ -134,7 +134,7 @@ Public Class SessionTests
         Assert.False(Cams(1).DelayStartTime)
     End Sub
 
-    ' P6: the Exposure dialog's OK writes bin, exposure and sequence into the target's camera, which then
+    ' The Exposure dialog's OK writes bin, exposure and sequence into the target's camera, which then
     ' refills to the same end time as Session's Exposure button does.
     <Fact> Public Sub ExposureOkRefillsToTheSameEnd()
         Plan("M31", "M33", "M1")
@@ -153,7 +153,7 @@ Public Class SessionTests
         Assert.Equal(3, T.Filter(0).Count)
     End Sub
 
-    ' P7: the plan text has the header, the night, and per target its start, transit, place and series,
+    ' The plan text has the header, the night, and per target its start, transit, place and series,
     ' a Shuffle target (its Sequence set in the Exposure dialog) as well as the Staircase ones after it.
     <Fact> Public Sub PlanTextListsTargetsAndSeries()
         Plan("M31", "M33", "M1")
@@ -183,7 +183,7 @@ Public Class SessionTests
         Assert.InRange((Middle - L.Transit) * 86400, -Colour, Colour)
     End Sub
 
-    ' P8: each acquisition setting's file lines for a known plan; the .log is always the plan text.
+    ' Each acquisition setting's file lines for a known plan; the .log is always the plan text.
     <Fact> Public Sub ExportWritesEachAcquisitionFormat()
         Plan("M31", "M33", "M1")
         S.CreatePlan()
