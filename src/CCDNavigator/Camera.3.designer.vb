@@ -1,6 +1,0 @@
-Namespace CCDNavigator
-Partial Class Camera
-    Inherits System.Windows.Forms.Form
-
-End Class
-End Namespace
