@@ -173,6 +173,9 @@ Public Class CameraSiteTests
         C.EqualsButton.PerformClick()
         Assert.Equal({2D, 2D, 2D, 2D, 2D, 1D, 1D, 2D}, {C.FltrBin2.Value, C.FltrBin3.Value, C.FltrBin4.Value, C.FltrBin5.Value, C.FltrBin6.Value, C.FltrBin7.Value, C.FltrBin8.Value, C.FltrBin9.Value})
         Assert.Equal({300D, 300D, 600D, 600D, 600D, 120D, 120D, 600D}, {C.FltrExp2.Value, C.FltrExp3.Value, C.FltrExp4.Value, C.FltrExp5.Value, C.FltrExp6.Value, C.FltrExp7.Value, C.FltrExp8.Value, C.FltrExp9.Value})
+        C.FltrExp1.Value = 6000 ' doubled, held at the 10000 s maximum
+        C.EqualsButton.PerformClick()
+        Assert.Equal({6000D, 10000D, 10000D, 120D}, {C.FltrExp2.Value, C.FltrExp4.Value, C.FltrExp9.Value, C.FltrExp7.Value})
     End Sub
 
     ' ---- Site ----

@@ -180,6 +180,21 @@ Public Class MainTests
         End Try
     End Sub
 
+    ' At latitude 52 the midsummer sun never reaches -18 degrees; that night alone uses a raised angle.
+    <Fact> Public Sub ASummerNightLeavesTheSitesTwilightAngle()
+        Setup.Main()
+        Dim S = My.Forms.Session, O = My.Forms.Observatory, D = S.SessDate, Kept As Double() = {O.Latitude, O.TwilAng}
+        Try
+            O.Latitude = 52 : S.SessDate = #12/15/2026# : S.Init()
+            Dim Winter As Double = S.DarkStart
+            S.SessDate = #6/21/2026#
+            S.SessDate = #12/15/2026#
+            Assert.Equal(Winter, S.DarkStart)
+        Finally
+            O.Latitude = Kept(0) : O.TwilAng = Kept(1) : S.SessDate = D : S.Init()
+        End Try
+    End Sub
+
     ' The Viewer's moon is the session night's own: on 15 Dec 2026 at the Default site a Moon lit
     ' 37-39 % sets near 22:48, and the chart's Moon.EL puts it up at 22:15 and down at 23:30; after
     ' midnight it follows the next morning's Moon.

@@ -71,6 +71,7 @@ Public Class SessionTests
         Plan("M31", "M33", "M45", "M1", "M42", "NGC2244", "M81", "3C273", "M51", "M57", "M27", "NGC7000")
         S.RowLast.PerformClick()
         Assert.Equal({"12 targets - Page 3 of 3", S.Targets.DSOO(10).Id}, {S.ListStatus.Text, S.Label1.Text})
+        Assert.Equal(My.Forms.Main.HiLiteColor, S.Label1.BackColor)
         S.PageUp.PerformClick()
         Assert.Equal(S.Targets.DSOO(5).Id, S.Label1.Text)
         S.PageDown.PerformClick() : S.PageDown.PerformClick()
@@ -151,6 +152,8 @@ Public Class SessionTests
         T.SetLRGB(Zero - T.ExposeFrom)
         Assert.InRange(T.ExposeUntil, Zero - T.TimeUsed / T.SeqCycles, Zero)
         Assert.Equal(3, T.Filter(0).Count)
+        E.FltrExp1.Value = 6000 : E.EqualsButton.PerformClick() ' doubled, held at the 10000 s maximum
+        Assert.Equal({6000D, 10000D, 10000D}, {E.FltrExp3.Value, E.FltrExp6.Value, E.FltrExp9.Value})
     End Sub
 
     ' The plan text has the header, the night, and per target its start, transit, place and series,
@@ -262,6 +265,12 @@ Public Class SessionTests
             S.Targets.N_Obj = 0
             Assert.True(S.Import(F & ".xml"))
             Assert.Equal({"M31", "M33", "M1"}, {S.Targets.DSOO(0).Id, S.Targets.DSOO(1).Id, S.Targets.DSOO(2).Id})
+            File.WriteAllText(F & "B.xml", New System.Text.RegularExpressions.Regex("<RA>[^<]*</RA>").Replace(File.ReadAllText(F & ".xml"), "<RA>x</RA>", 1))
+            S.Targets.N_Obj = 0
+            Assert.True(S.Import(F & "B.xml")) ' the row that cannot be read is left out
+            Assert.Equal({"M33", "M1"}, {S.Targets.DSOO(0).Id, S.Targets.DSOO(1).Id})
+            S.Targets.N_Obj = 0
+            Assert.True(S.Import(F & ".xml"))
             Assert.Equal("3 targets - Page 1 of 1", S.ListStatus.Text)
             Assert.Contains(S.Chart1.Series("Transit").Points, Function(P) P.Y = 5) ' M31 transits inside its window
             Cams(1).Filter(0).Count = 0
@@ -273,7 +282,7 @@ Public Class SessionTests
             Assert.Equal(0, S.Targets.N_Obj)
             Assert.Equal("0 targets", S.ListStatus.Text)
         Finally
-            File.Delete(F & ".xml")
+            File.Delete(F & ".xml") : File.Delete(F & "B.xml")
         End Try
     End Sub
 

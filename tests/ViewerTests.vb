@@ -137,6 +137,32 @@ Public Class ViewerTests
         Assert.InRange(Utils.PosPA(D.RA, D.DC, A.RA, A.Dec), 89, 91)
     End Sub
 
+    ' With a rotator, Restart on an unmoved frame keeps the target where it was; Next then frames B.
+    <Fact> Public Sub RotatorRestartWithoutMovingKeepsTheTarget()
+        Dim D = Obj("M45"), V = Open(D), E = My.Forms.EzGuide, RA0 = D.RA, DC0 = D.DC
+        Cam.GuidingMode = "Off Axis Guided" : Cam.Rotator = True : Cam.Radius = 30 : Cam.RefMagBright = 4 : Cam.RefMagFaint = 12
+        TheSky6.DataWizard.Stars.AddRange({StarAt("A", D, 25, 90, 8), StarAt("B", D, 25, 270, 9)})
+        Using Clicks(E.RestartButton, E.NextButton, E.DoneButton)
+            V.Plan_Button.PerformClick()
+        End Using
+        Assert.Equal("B", D.GuideStar)
+        Assert.InRange(60 * Utils.PosDX(RA0, DC0, D.RA, D.DC), 4.5, 5.5)
+        Assert.InRange(Utils.PosPA(RA0, DC0, D.RA, D.DC), 89, 91)
+    End Sub
+
+    ' Without a rotator, a star at PA 5 is 15 degrees from a guider angle of 350.
+    <Fact> Public Sub OffAxisTakesAStarAcrossZeroDegrees()
+        Dim D = Obj("M45"), V = Open(D)
+        Cam.GuidingMode = "Off Axis Guided" : Cam.Rotator = False : Cam.Radius = 30 : Cam.Angle = 350
+        Cam.RefMagBright = 4 : Cam.RefMagFaint = 12
+        TheSky6.DataWizard.Stars.Add(StarAt("Zero", D, 30, 5, 8))
+        Using Clicks(My.Forms.EzGuide.DoneButton)
+            V.Plan_Button.PerformClick()
+        End Using
+        Assert.True(S.IsInPlan(D))
+        Assert.Equal("Zero", D.GuideStar)
+    End Sub
+
     <Fact> Public Sub GuidescopeTakesTheBrightestStarInsideTheGuideBox()
         Dim D = Obj("M45"), V = Open(D)
         Cam.GuidingMode = "Guidescope" : Cam.Radius = 30 : Cam.Angle = 30 : Cam.RefMagBright = 4 : Cam.RefMagFaint = 12
@@ -202,6 +228,8 @@ Public Class ViewerTests
         Assert.Equal({"NGC224"}, Listed())
         V.DRO.PA = 90
         Assert.Equal({"M32", "NGC224"}, Listed())
+        V.DRO = New DSO With {.Id = "Near24h", .RA = 23.99, .DC = 41.27} ' no object at or past the window start
+        Assert.Empty(Listed())
     End Sub
 
     <Fact> Public Sub ShowObjectCentresTheChartAndTurnsTheFovi()

@@ -313,10 +313,10 @@ Partial Public Class Camera
 
         ' Exposures 2 and 3 equal filter 1's, 4, 5, 6 and 9 are double it, and 7 and 8 copy filter
         ' 0's. For example, FltrExp1 = 30 gives 30 for filters 2 and 3 and 60 for 4, 5, 6 and 9. A
-        ' doubled value above that control's Maximum makes the Value assignment throw.
-        FltrExp2.Value = FltrExp1.Value : FltrExp3.Value = FltrExp1.Value : FltrExp4.Value = 2 * FltrExp1.Value
-        FltrExp5.Value = 2 * FltrExp1.Value : FltrExp6.Value = 2 * FltrExp1.Value : FltrExp7.Value = FltrExp0.Value
-        FltrExp8.Value = FltrExp0.Value : FltrExp9.Value = 2 * FltrExp1.Value
+        ' doubled value above that control's Maximum is held at the Maximum.
+        FltrExp2.Value = FltrExp1.Value : FltrExp3.Value = FltrExp1.Value : FltrExp4.Value = Math.Min(2 * FltrExp1.Value, FltrExp4.Maximum)
+        FltrExp5.Value = Math.Min(2 * FltrExp1.Value, FltrExp5.Maximum) : FltrExp6.Value = Math.Min(2 * FltrExp1.Value, FltrExp6.Maximum) : FltrExp7.Value = FltrExp0.Value
+        FltrExp8.Value = FltrExp0.Value : FltrExp9.Value = Math.Min(2 * FltrExp1.Value, FltrExp9.Maximum)
 
         ' Repaints first, so the copied values are visible when the pop-up appears.
         Refresh()

@@ -246,14 +246,14 @@ Public Class CameraEdit
 
         FltrExp2.Value = FltrExp1.Value
         FltrExp3.Value = FltrExp1.Value
-        ' FltrExp1 above 5000 makes the doubled value exceed the 10000 maximum, and assigning it
-        ' throws. For example, 300 s on filter 1 gives 600 s for filters 4, 5, 6 and 9.
-        FltrExp4.Value = 2 * FltrExp1.Value
-        FltrExp5.Value = 2 * FltrExp1.Value
-        FltrExp6.Value = 2 * FltrExp1.Value
+        ' The doubled value is held at the 10000 maximum, so FltrExp1 above 5000 gives 10000 s.
+        ' For example, 300 s on filter 1 gives 600 s for filters 4, 5, 6 and 9.
+        FltrExp4.Value = Math.Min(2 * FltrExp1.Value, FltrExp4.Maximum)
+        FltrExp5.Value = Math.Min(2 * FltrExp1.Value, FltrExp5.Maximum)
+        FltrExp6.Value = Math.Min(2 * FltrExp1.Value, FltrExp6.Maximum)
         FltrExp7.Value = FltrExp0.Value
         FltrExp8.Value = FltrExp0.Value
-        FltrExp9.Value = 2 * FltrExp1.Value
+        FltrExp9.Value = Math.Min(2 * FltrExp1.Value, FltrExp9.Maximum)
         ' Centres the popup on this form. For example, X = 100, width 261 and popup width 200 give
         ' 100 + 130.5 - 100 = 130.5, which CInt rounds to 130.
         PopUp.Launch("Binning and exposure have been set", CInt(Me.Location.X + Me.Size.Width / 2 - PopUp.Size.Width / 2), CInt(Me.Location.Y + Me.Height / 2 - PopUp.Size.Height / 2))

@@ -684,6 +684,13 @@ Partial Public Class EzGuide
                                         .Property(FOV_Name, 0, FOV_NS_Offset) = 0
                                     End With
                                     Call Sky6Chart.Refresh()
+                                    ' Snapshot of the centre and angle as drawn, so Restart can
+                                    ' tell whether the user moved the frame.
+                                    R1 = Sky6Chart.RightAscension
+                                    DC1 = Sky6Chart.Declination
+                                    With Sky6FOVI
+                                        RI = .Property(FOV_Name, 0, FOV_Angle)
+                                    End With
 
                                     Try
                                         Call Sky6Chart.Find(RangeStar(i).SAO)
@@ -803,9 +810,10 @@ Partial Public Class EzGuide
                                 ' Camera.InitPA). The same 40, read as a percentage, limits DX to
                                 ' 0.6 to 1.4 of Camera.Radius (Radius 40 gives 24 to 56).
                                 ' Magnitude must lie strictly between the two reference
-                                ' magnitudes. The - 360 term catches a wrap: AG 350 against a
-                                ' reference of 10 gives |350 - 10 - 360| = 20.
-                                If (Math.Abs(GuideStar(i).AG - Range(Camera.Angle + Camera.InitPA)) < MaxAngle Or Math.Abs(GuideStar(i).AG - Range(Camera.Angle + Camera.InitPA) - 360) < MaxAngle) And GuideStar(i).DX > Camera.Radius * (1 - MaxAngle / 100) And GuideStar(i).DX < Camera.Radius * (1 + MaxAngle / 100) And GuideStar(i).Mag > Camera.RefMagBright And GuideStar(i).mag < Camera.RefMagFaint Then
+                                ' magnitudes. The - 360 and + 360 terms catch a wrap: AG 350
+                                ' against a reference of 10 gives |350 - 10 - 360| = 20, and AG 10
+                                ' against 350 gives |10 - 350 + 360| = 20.
+                                If (Math.Abs(GuideStar(i).AG - Range(Camera.Angle + Camera.InitPA)) < MaxAngle Or Math.Abs(GuideStar(i).AG - Range(Camera.Angle + Camera.InitPA) - 360) < MaxAngle Or Math.Abs(GuideStar(i).AG - Range(Camera.Angle + Camera.InitPA) + 360) < MaxAngle) And GuideStar(i).DX > Camera.Radius * (1 - MaxAngle / 100) And GuideStar(i).DX < Camera.Radius * (1 + MaxAngle / 100) And GuideStar(i).Mag > Camera.RefMagBright And GuideStar(i).mag < Camera.RefMagFaint Then
                                     RangeStar(RangeStarCount) = GuideStar(i)
                                     j = 1
                                     For n = 0 To RangeStarCount - 1

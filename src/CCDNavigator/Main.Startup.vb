@@ -285,7 +285,7 @@ Partial Public Class Main
         AutoUpdatesToolStripMenuItem.Checked = CheckVersion
         If CheckVersion Then
 
-            If FileDownload("http://updates.example/CCDN_Version.txt", Folder_Updates & "Version.txt") Then
+            If FileDownload("https://updates.example/CCDN_Version.txt", Folder_Updates & "Version.txt") Then
                 Dim FSO As Object
                 Dim txtfil, vers As Object
                 FSO = CreateObject("Scripting.FileSystemObject")
@@ -298,7 +298,7 @@ Partial Public Class Main
                     If MsgBox("A new version " + vers + " is available" & vbCrLf & vbCrLf & "Download and install now?", MsgBoxStyle.YesNo, "CCDNavigator") = MsgBoxResult.Yes Then
                         Notify("UPDATED")
                         Me.Hide()
-                        If FileDownload("http://updates.example/CCDN2.zip", Folder_Updates & "CCDN2.zip") Then
+                        If FileDownload("https://updates.example/CCDN2.zip", Folder_Updates & "CCDN2.zip") Then
                             If MyZipRead(Folder_Updates & "CCDN2.zip", Folder_Updates) = True Then
                                 FSO.Deletefile(Folder_Updates & "CCDN2.zip")
 

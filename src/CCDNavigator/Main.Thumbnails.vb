@@ -269,7 +269,7 @@ Partial Public Class Main
         Dim ZipFileIn As Object, ThumbFolder As Object
         ZipFileIn = Folder_Catalogs & "CCDN2_Plus_Pack.zip"
         ThumbFolder = Folder_Catalogs
-        If Not FileDownload("http://www.astro-planner.example/CCDN2_Plus_Pack.zip", ZipFileIn) Then
+        If Not FileDownload("https://www.astro-planner.example/CCDN2_Plus_Pack.zip", ZipFileIn) Then
             Try
                 MyFileSystem.DeleteFile(ZipFileIn)
             Catch ex As Exception

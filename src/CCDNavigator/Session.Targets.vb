@@ -105,27 +105,32 @@ Partial Public Class Session
         For Each dataRow As DataRow In dataSet.Tables(0).Rows
             Dim converted As New DSO()
             converted.NotValid = True
-            converted.Id = CStr(dataRow(0))
-            converted.CatName = CStr(dataRow(1))
-            converted.CatNum = CLng(dataRow(2))
-            converted.Aliases = CStr(dataRow(3))
-            converted.Type = CStr(dataRow(4))
-            converted.Descr = CStr(dataRow(5))
-            converted.RA = CDbl(dataRow(6))
-            converted.DC = CDbl(dataRow(7))
-            ' X_RA and X_DC keep the loaded coordinates so that Remove can restore them.
-            converted.X_RA = converted.RA
-            converted.X_DC = converted.DC
-            converted.PA = CDbl(dataRow(8))
-            converted.Size = CDbl(dataRow(9))
-            converted.Mag = CDbl(dataRow(10))
-            converted.Cnstln = CStr(dataRow(11))
-            converted.Credit = CStr(dataRow(12))
-            converted.Photo = CStr(dataRow(13))
-            converted.GuideStar = CStr(dataRow(14))
-            converted.GuideMag = CDbl(dataRow(15))
+            Try
+                converted.Id = CStr(dataRow(0))
+                converted.CatName = CStr(dataRow(1))
+                converted.CatNum = CLng(dataRow(2))
+                converted.Aliases = CStr(dataRow(3))
+                converted.Type = CStr(dataRow(4))
+                converted.Descr = CStr(dataRow(5))
+                converted.RA = CDbl(dataRow(6))
+                converted.DC = CDbl(dataRow(7))
+                ' X_RA and X_DC keep the loaded coordinates so that Remove can restore them.
+                converted.X_RA = converted.RA
+                converted.X_DC = converted.DC
+                converted.PA = CDbl(dataRow(8))
+                converted.Size = CDbl(dataRow(9))
+                converted.Mag = CDbl(dataRow(10))
+                converted.Cnstln = CStr(dataRow(11))
+                converted.Credit = CStr(dataRow(12))
+                converted.Photo = CStr(dataRow(13))
+                converted.GuideStar = CStr(dataRow(14))
+                converted.GuideMag = CDbl(dataRow(15))
+            Catch ex As Exception
+                Continue For
+            End Try
             ' Add silently skips duplicate Ids, entries with no duration, and entries that lack a
-            ' guide star when guiding is on.
+            ' guide star when guiding is on. A row with an empty or unreadable field is skipped
+            ' the same way above.
             Add(converted)
         Next dataRow
         dataSet.Dispose()

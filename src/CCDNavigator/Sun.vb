@@ -15,7 +15,7 @@ Public Class Sun
     Public Shared SunOppRA(365) As Double
     ''' <summary>
     ''' Reads Session.JDate, Session.SessDate and Observatory, so these must be set first. Every
-    ''' call overwrites all the shared fields and may raise Observatory.TwilAng.
+    ''' call overwrites all the shared fields.
     ''' </summary>
     Public Shared Sub Init()
         ' These are declared As Object, so the arithmetic below is late bound and needs Option
@@ -78,12 +78,12 @@ Public Class Sun
         End If
 
         'dark night
-        If IIf(Observatory.Latitude >= 0, DC - (90 - Observatory.Latitude), -DC - (90 + Observatory.Latitude)) >= Observatory.TwilAng Then Observatory.TwilAng = Math.Ceiling(IIf(Observatory.Latitude >= 0, DC - (90 - Observatory.Latitude), -DC - (90 + Observatory.Latitude)))
+        Dim TwilAng As Double = Observatory.TwilAng
+        If IIf(Observatory.Latitude >= 0, DC - (90 - Observatory.Latitude), -DC - (90 + Observatory.Latitude)) >= TwilAng Then TwilAng = Math.Ceiling(IIf(Observatory.Latitude >= 0, DC - (90 - Observatory.Latitude), -DC - (90 + Observatory.Latitude)))
         ' TwilAng may have just been raised to the ceiling of the sun's lowest altitude at this
         ' latitude. For example, latitude 52 and DC 23.4 give 23.4 - 38 = -14.6, so a TwilAng of
-        ' -18 becomes -14. The raised value is written back to Observatory.TwilAng, so later calls
-        ' see it.
-        equ = Math.Sin(Observatory.TwilAng * PI / 180) - Math.Sin(Observatory.Latitude * PI / 180) * Math.Sin(DC * PI / 180)
+        ' -18 becomes -14. Only this date uses the raised value; Observatory.TwilAng is kept.
+        equ = Math.Sin(TwilAng * PI / 180) - Math.Sin(Observatory.Latitude * PI / 180) * Math.Sin(DC * PI / 180)
         y = Math.Cos(Observatory.Latitude * PI / 180) * Math.Cos(DC * PI / 180)
         If y = 0 Then
             ' With no solution, both ends fall on solar midnight (transit + 180 degrees), so the

@@ -307,6 +307,8 @@ Public Class Viewer
         ' window start, and the next loop stops at the first entry at or past its end.
         Do Until PresentList.DSOO(I).RA >= PrevRA
             I += 1
+            ' Past the last entry, the window's end is looked for from entry 0, 24 h lower.
+            If I = PresentList.N_Obj Then I = 0 : NewRA -= 24 : Exit Do
         Loop
         J = 1
         Do Until PresentList.DSOO(I).RA >= NewRA
@@ -440,7 +442,7 @@ Public Class Viewer
                 Exit Sub
             End If
             Try
-                Sky6Scope.sync(Star(SI).RA, Star(SI).DC, Star(SI).SAO)
+                Sky6Scope.sync(Precessed(0), Precessed(1), Star(SI).SAO)
             Catch ex As Exception
                 ' A failed sync is reported, but the target slew still runs.
                 PopUp.Launch("SYNC failed", Me.Location.X + Me.Size.Width / 2 - PopUp.Size.Width / 2, Me.Location.Y + Me.Size.Height / 2 - PopUp.Size.Height / 2)
