@@ -180,14 +180,16 @@ Public Class MainTests
         End Try
     End Sub
 
-    ' At latitude 52 the midsummer sun never reaches -18 degrees; that night alone uses a raised angle.
-    <Fact> Public Sub ASummerNightLeavesTheSitesTwilightAngle()
+    ' At latitude 52 the midsummer sun never reaches -18 degrees; that night alone uses a raised angle,
+    ' and is dark from about 00:19 to 01:44.
+    <Fact> Public Sub ASummerNightFarNorthIsShortAndLeavesTheSitesTwilightAngle()
         Setup.Main()
         Dim S = My.Forms.Session, O = My.Forms.Observatory, D = S.SessDate, Kept As Double() = {O.Latitude, O.TwilAng}
         Try
             O.Latitude = 52 : S.SessDate = #12/15/2026# : S.Init()
             Dim Winter As Double = S.DarkStart
             S.SessDate = #6/21/2026#
+            Assert.InRange(S.DarkEnd - S.DarkStart, 1 / 24, 2 / 24)
             S.SessDate = #12/15/2026#
             Assert.Equal(Winter, S.DarkStart)
         Finally

@@ -66,7 +66,9 @@ Partial Public Class Session
         L_Date = DateAdd(DateInterval.Day, -1, L_Date)
         Call Sun.Init()
         SunSet = Sun.SunSet
-        DarkStart = Sun.DarkStart
+        ' A dark start after midnight (before noon), as on a short summer night far north, is
+        ' in the next day, as DSO's transit is.
+        DarkStart = Sun.DarkStart + IIf(Sun.DarkStart < 0.5, 1.0#, 0.0#)
         SessStart = DarkStart
         Call Targets.Init()
         ' Every one of the NumCameras slots that Add hands out gets a camera.
