@@ -131,7 +131,7 @@ Partial Public Class Session
         ' Steps a whole page at a time until the next page would start at or past the last target,
         ' and makes that page's first target current. For example, 12 targets with 5 per page stop
         ' at 10. With no targets it stays at 0.
-        TargetRow = 0 : CurrentTarget = 0 : Do While TargetRow + NRows * NCols < Targets.N_Obj : TargetRow += NRows * NCols : Loop : CurrentTarget = TargetRow : LoadPictures()
+        TargetRow = 0 : Do While TargetRow + NRows * NCols < Targets.N_Obj : TargetRow += NRows * NCols : Loop : CurrentTarget = TargetRow : LoadPictures()
     End Sub
     Private Sub PageUp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageUp.Click
         ' Goes back one page but never below 0. For example, 5 becomes 0, and 3 also becomes 0.
